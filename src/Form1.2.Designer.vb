@@ -1,0 +1,50 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmdOpen As Button
+    Friend WithEvents MenuStrip1 As MenuStrip
+    Friend WithEvents ファイルToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 設定ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents cmdClose As Button
+    Friend WithEvents SerialPort1 As IO.Ports.SerialPort
+    Friend WithEvents txtMonitor As TextBox
+    Friend WithEvents Button5 As Button
+    Friend WithEvents 終了ALTF4ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FolderBrowserDialog1 As FolderBrowserDialog
+    Friend WithEvents Timer1 As Timer
+    Friend WithEvents LogSave As Button
+    Friend WithEvents Label2 As Label
+    Friend WithEvents chkDump As CheckBox
+    Friend WithEvents txtSend As TextBox
+    Friend WithEvents btnSend As Button
+    Friend WithEvents TimerExec As Timer
+    Friend WithEvents COM1ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM2ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM3ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM4ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM5ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM6ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM7ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM8ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM9ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM10ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM11ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM12ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM13ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM14ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM15ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM16ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM17ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM18ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM19ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents COM20ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As ToolStripSeparator
+    Friend WithEvents BpsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BpsToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents chkTimeDisp As CheckBox
+    Friend WithEvents pnlChan01 As Panel
+    Friend WithEvents lblTaniCh01 As Label
+    Friend WithEvents lblChanName01 As Label
+    Friend WithEvents lblValCh01 As Label
+    Friend WithEvents pnlMinCh01 As Panel
+End Class

@@ -1,0 +1,49 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Ext5ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblEtcText As System.Windows.Forms.Label
+    Friend WithEvents txtUpperLimit As System.Windows.Forms.TextBox
+    Friend WithEvents txtLowerLimit As System.Windows.Forms.TextBox
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txtDataCount As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents lblTani1 As System.Windows.Forms.Label
+    Friend WithEvents lblTani2 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents lblGoHiLow As System.Windows.Forms.Label
+    Friend WithEvents lblGoHiLo As System.Windows.Forms.Label
+    Friend WithEvents btnManuSmp As System.Windows.Forms.Button
+    Friend WithEvents ModeOToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 自動サンプリングToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 手動サンプリングToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM1_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM2_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM3_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM4_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM5_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM6_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM7_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM8_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM9_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM10_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM11_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM12_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM13_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM14_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM15_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM16_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM17_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM18_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM19_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents COM20_OutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BpsOut1ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BpsOut2ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
