@@ -18,6 +18,12 @@ Partial Public Class Form1
         C_OUT_LO = 1 '警報下限(黄色)
         C_OUT_HI = 2 '警報上限(赤)
     End Enum
+    ''' <summary>
+    ''' When the compare reply is sent: 0 on each display tick (MyClock), 1 on receive.
+    ''' </summary>
+    Public Enum MONO_STICK_SEND_TIMING As Integer
+        TargetMono = 0
+    End Enum
 #End Region
 
 #Region "共通受信データ入力"

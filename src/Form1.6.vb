@@ -1,6 +1,5 @@
 Imports System.IO.Ports
 Imports System.Management
-Imports Microsoft.VisualBasic.CallType
 Imports System.IO
 
 Partial Public Class Form1

@@ -2,6 +2,7 @@ Option Strict Off
 Option Explicit On
 Imports Microsoft.VisualBasic
 Imports System.Text
+Imports System.Runtime.InteropServices
 ''' <summary>
 ''' Reads and writes the monitor settings in an INI file through the Windows profile API. Writes go
 ''' through an ANSI declaration and reads through an Auto one, so text outside the system code page,
@@ -11,29 +12,35 @@ Module modIniFile
     ' Declare functions used to read/write to 
     ' settings file.
 
-    Declare Function WritePrivateProfileString Lib "KERNEL32.DLL" Alias "WritePrivateProfileString" (
+    <DllImport("KERNEL32.DLL", CharSet:=CharSet.Ansi)>
+    Function WritePrivateProfileString(
     ByVal lpAppName As String,
     ByVal lpKeyName As String,
     ByVal lpString As String,
     ByVal lpFileName As String) As Integer
+    End Function
 
     ''' <summary>
     ''' Missing keys, sections or files give back lpDefault, so a first run with no INI file loads
     ''' every default without error.
     ''' </summary>
-    Public Declare Auto Function GetPrivateProfileString Lib "KERNEL32.DLL" (
+    <DllImport("KERNEL32.DLL", CharSet:=CharSet.Auto)>
+    Public Function GetPrivateProfileString(
     ByVal lpAppName As String,
     ByVal lpKeyName As String,
     ByVal lpDefault As String,
     ByVal lpReturnedString As System.Text.StringBuilder,
     ByVal nSize As Integer,
     ByVal lpFileName As String) As Integer
+    End Function
 
-    Public Declare Auto Function GetPrivateProfileInt Lib "KERNEL32.DLL" (
+    <DllImport("KERNEL32.DLL", CharSet:=CharSet.Auto)>
+    Public Function GetPrivateProfileInt(
        ByVal lpAppName As String,
        ByVal lpKeyName As String,
        ByVal nDefault As Integer,
        ByVal lpFileName As String) As Integer
+    End Function
 
     ' Declare Global constants to use when reading/writing to settings file.
     Public Const C_STR_CH_ID_LIST As String = "CH_ID_LIST"
@@ -105,6 +112,8 @@ Module modIniFile
 
             GetPrivateProfileString(C_STR_SETTING, "DebugLevel", "0", l_returned_string, l_returned_string.Capacity, p_iniFilePath)
             g_strDebugLevel = l_returned_string.ToString
+            GetPrivateProfileString(C_STR_SETTING, "Monitor", "0", l_returned_string, l_returned_string.Capacity, p_iniFilePath)
+            g_chkMonitor = Val(l_returned_string.ToString)
             GetPrivateProfileString(C_STR_SETTING, "DropCnt", "3", l_returned_string, l_returned_string.Capacity, p_iniFilePath)
             g_intDropCnt = Val(l_returned_string.ToString)
             'setting

@@ -1,0 +1,70 @@
+''' <summary>J8 moving average and J9 the per-channel table with its scale conversion.</summary>
+Public Class PanelTests
+    ''' <summary>Gives channel 1 the default scaling: the received value is shown as it is.</summary>
+    Friend Shared Sub PlainScaling()
+        g_sglKeisuVal(1) = 1 : g_sglOff1Val(1) = 0 : g_sglOff2Val(1) = 0 : g_intDispPoint(1) = -1
+    End Sub
+
+    <Fact>
+    Public Sub MovingAverageShowsTheMeanOfTheLastValues()
+        Dim f = TestProgram.Main
+        Ui.OnDialog(Of frmKeisuInput)(
+            Sub(dlg)
+                dlg.txtTaniInput.Text = "3"
+                dlg.cmdOk.PerformClick()
+            End Sub)
+        Ui.Run(
+            Sub()
+                f.移動平均設定AToolStripMenuItem.PerformClick()
+                Assert.Equal(3, g_ave_max)
+                PlainScaling()
+                Dim panel = f.objDispPanel(0)
+                panel.SetFormDefaultText(7)
+                f.chkDispType.Checked = True
+                Try
+                    For Each strVal In {"10", "20", "30", "70"}
+                        panel.SetPanelDatas(strVal, "", "80", "3.0", "", Form1.CALL_TYPE.C_CALL_RECV, "")
+                        panel.DispPanelDatas(True, CallType.Get)
+                    Next
+                    Assert.Equal("40", panel.lblVal.Text)
+                    f.chkDispType.Checked = False
+                    panel.SetPanelDatas("70", "", "80", "3.0", "", Form1.CALL_TYPE.C_CALL_RECV, "")
+                    panel.DispPanelDatas(True, CallType.Get)
+                    Assert.Equal("70", panel.lblVal.Text)
+                Finally
+                    f.chkDispType.Checked = False
+                End Try
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ScaleConversionMapsTheInputRangeOntoTheShownRange()
+        Dim f = TestProgram.Main
+        Ui.OnDialog(Of frmTaniKeisuMinMax)(
+            Sub(grid)
+                Ui.OnDialog(Of frmAutoCalc)(
+                    Sub(calc)
+                        calc.txtMinBefore.Text = "4" : calc.txtMaxBefore.Text = "20"
+                        calc.txtMinAfter.Text = "0" : calc.txtMaxAfter.Text = "100"
+                        calc.cmdOk.PerformClick()
+                    End Sub)
+                Dim onClick = GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                onClick.Invoke(grid.DataGridView1, {New DataGridViewCellEventArgs(6, 0)})
+                Assert.Equal("6.25", grid.DataGridView1.Rows(0).Cells(3).Value)
+                grid.cmdOk.PerformClick()
+            End Sub)
+        Ui.Run(
+            Sub()
+                PlainScaling()
+                f.単位係数上下限値設定ToolStripMenuItem.PerformClick()
+                Assert.Equal(6.25F, g_sglKeisuVal(1))
+                Assert.Equal(-4.0F, g_sglOff1Val(1))
+                Assert.Equal(0.0F, g_sglOff2Val(1))
+                Assert.Equal(4.0F, g_sglPBScaleMin(0))
+                Assert.Equal(100.0F, g_sglPAScaleMax(0))
+                f.objDispPanel(0).SetPanelDatas("12", "", "80", "3.0", "", Form1.CALL_TYPE.C_CALL_RECV, "")
+                Assert.Equal("50", f.objDispPanel(0).m_DispVal)
+                PlainScaling()
+            End Sub)
+    End Sub
+End Class
