@@ -21,13 +21,14 @@ Public Class StartTests
     <Fact>
     Public Sub ComMenuListsEachPortAndKeepsTheChosenOne()
         Dim f = TestProgram.Main
+        Dim strEmpty = Path.Combine(TestProgram.WorkDir, "empty")
+        Directory.CreateDirectory(strEmpty)
         File.WriteAllText(Path.Combine(TestProgram.WorkDir, "COM12"), "")
-        File.WriteAllText(Path.Combine(TestProgram.WorkDir, "COM5"), "")
         Try
             Ui.Run(
                 Sub()
                     f.再読み込みToolStripMenuItem.PerformClick()
-                    Assert.Equal({"COM3 Serial Port", "COM5 Serial Port", "COM12 Serial Port"},
+                    Assert.Equal({"COM3 Serial Port", "COM4 Serial Port", "COM12 Serial Port"},
                                  {f.COM1ToolStripMenuItem.Text, f.COM2ToolStripMenuItem.Text, f.COM3ToolStripMenuItem.Text})
                     Assert.False(f.COM4ToolStripMenuItem.Available)
                     f.COM3ToolStripMenuItem.PerformClick()
@@ -37,10 +38,18 @@ Public Class StartTests
                     f.BpsToolStripMenuItem.PerformClick()
                     Assert.True(f.BpsToolStripMenuItem.Checked)
                     Assert.False(f.BpsToolStripMenuItem1.Checked)
+
+                    ' With no port at all the start buttons go off and a message says so.
+                    Environment.CurrentDirectory = strEmpty
+                    Ui.Messages.Clear()
+                    f.再読み込みToolStripMenuItem.PerformClick()
+                    Assert.Contains("有効なCOMポートが存在しません！", Ui.Messages)
+                    Assert.False(f.cmdOpen.Enabled)
+                    Assert.Equal("<なし>", f.COM1ToolStripMenuItem.Text)
                 End Sub)
         Finally
+            Environment.CurrentDirectory = TestProgram.WorkDir
             File.Delete(Path.Combine(TestProgram.WorkDir, "COM12"))
-            File.Delete(Path.Combine(TestProgram.WorkDir, "COM5"))
             Ui.Run(
                 Sub()
                     f.再読み込みToolStripMenuItem.PerformClick()
