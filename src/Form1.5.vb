@@ -150,8 +150,9 @@ Partial Public Class Form1
         SaveFileDialog1.RestoreDirectory = True
 
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ' The full path is kept for saving, but the box shows only the file name.
-            g_strSaveDirPath = SaveFileDialog1.FileName
+            ' The full path is kept for saving, but the box shows only the file name. The program
+            ' splits paths at "\", so a "/" that the dialog gives off Windows is turned into one.
+            g_strSaveDirPath = SaveFileDialog1.FileName.Replace(IO.Path.DirectorySeparatorChar, "\"c)
             l_pos = g_strSaveDirPath.LastIndexOf("\")
             If l_pos >= 0 Then
                 txtFileName.Text = g_strSaveDirPath.Substring(l_pos + 1)

@@ -111,7 +111,8 @@ Public Class frmUpLowInput
 				li.SubItems(3).Text = txtLowerLimit.Text
 				li.SubItems(4).Text = txtHystelisis.Text
 				li.SubItems(5).Text = IIf(chkRsOutput.Checked, C_VLD_RSOUT, C_IVLD_RSOUT)
-				ListView1.Items(i) = li
+				' The row is the list's own item, changed in place: putting it back at its own index
+				' is refused by Mono's ListView.
 				
 			Next 
 		End If
@@ -248,7 +249,7 @@ Public Class frmUpLowInput
 				l_curListViewItem.SubItems(4).Text = txtHystelisis.Text
 				l_curListViewItem.SubItems(5).Text = IIf(chkRsOutput.Checked, C_VLD_RSOUT, C_IVLD_RSOUT)
 
-				ListView1.Items(i) = l_curListViewItem
+				' The row is changed in place (see cmdAllSame_Click).
 			End If
 		End If
 		

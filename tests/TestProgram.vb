@@ -61,7 +61,7 @@ Friend Module TestProgram
 
     Public Function StartChild(p_file As String, p_args As String) As Process
         Dim child = Process.Start(New ProcessStartInfo(p_file, p_args) With {
-            .UseShellExecute = False, .WorkingDirectory = WorkDir, .RedirectStandardOutput = True})
+            .UseShellExecute = False, .WorkingDirectory = WorkDir, .RedirectStandardOutput = True, .RedirectStandardError = True})
         SyncLock s_children
             s_children.Add(child)
         End SyncLock
@@ -101,7 +101,8 @@ Friend Class DevicePort
                     Dim count = reader.Read(buf, 0, buf.Length)
                     For i As Integer = 0 To count - 1
                         If buf(i) = 13 Or buf(i) = 10 Then
-                            If line.Count > 0 Then m_lines.Add(line.ToArray())
+                            ' The line keeps the byte that ended it.
+                            If line.Count > 0 Then m_lines.Add(line.Concat({buf(i)}).ToArray())
                             line.Clear()
                         Else
                             line.Add(buf(i))
@@ -118,7 +119,10 @@ Friend Class DevicePort
         m_write.Flush()
     End Sub
 
-    ''' <summary>The next line the program sent, as its bytes; Nothing when none comes in time.</summary>
+    ''' <summary>
+    ''' The next line the program sent, as its bytes with the CR or LF that ended it; Nothing
+    ''' when none comes in time.
+    ''' </summary>
     Public Function ReadBytes(Optional p_msec As Integer = 5000) As Byte()
         Dim line As Byte() = Nothing
         m_lines.TryTake(line, p_msec)
@@ -127,7 +131,7 @@ Friend Class DevicePort
 
     Public Function ReadLine(Optional p_msec As Integer = 5000) As String
         Dim line = ReadBytes(p_msec)
-        Return If(line Is Nothing, Nothing, Text.Encoding.GetEncoding(932).GetString(line))
+        Return If(line Is Nothing, Nothing, Text.Encoding.GetEncoding(932).GetString(line, 0, line.Length - 1))
     End Function
 
     Public Sub Clear()

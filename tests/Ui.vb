@@ -8,7 +8,7 @@ Imports System.Threading
 ''' </summary>
 Friend Module Ui
     Private s_invoker As Control
-    Private ReadOnly s_handlers As New List(Of Tuple(Of Type, Action(Of Form)))
+    Private ReadOnly s_handlers As New List(Of Tuple(Of Func(Of Form, Boolean), Action(Of Form)))
     Private s_failure As Exception
     Public ReadOnly Messages As New List(Of String)
 
@@ -55,8 +55,13 @@ Friend Module Ui
 
     ''' <summary>Hands the next shown dialog of type T to p_handler, on the UI thread.</summary>
     Public Sub OnDialog(Of T As Form)(p_handler As Action(Of T))
+        OnDialog(Function(f) TypeOf f Is T, Sub(f) p_handler(DirectCast(f, T)))
+    End Sub
+
+    ''' <summary>Hands the next shown form that p_match accepts to p_handler.</summary>
+    Public Sub OnDialog(p_match As Func(Of Form, Boolean), p_handler As Action(Of Form))
         SyncLock s_handlers
-            s_handlers.Add(Tuple.Create(GetType(T), New Action(Of Form)(Sub(f) p_handler(DirectCast(f, T)))))
+            s_handlers.Add(Tuple.Create(p_match, p_handler))
         End SyncLock
     End Sub
 
@@ -81,9 +86,9 @@ Friend Module Ui
                 DirectCast(fields.GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), Button())(0).PerformClick()
                 Continue For
             End If
-            Dim handler As Tuple(Of Type, Action(Of Form))
+            Dim handler As Tuple(Of Func(Of Form, Boolean), Action(Of Form))
             SyncLock s_handlers
-                handler = s_handlers.FirstOrDefault(Function(h) h.Item1 Is frm.GetType())
+                handler = s_handlers.FirstOrDefault(Function(h) h.Item1.Invoke(frm))
                 If handler IsNot Nothing Then s_handlers.Remove(handler)
             End SyncLock
             If handler Is Nothing Then Continue For

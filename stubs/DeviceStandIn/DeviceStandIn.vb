@@ -18,6 +18,8 @@ Public Module DeviceStandIn
     Private s_mux As Boolean
 
     Public Function Main(args As String()) As Integer
+        ' Each line goes out at once, also when the output is a pipe.
+        Console.SetOut(New StreamWriter(Console.OpenStandardOutput()) With {.AutoFlush = True})
         Dim devices As New List(Of String)
         Dim i As Integer = 0
         While i < args.Length
@@ -51,6 +53,7 @@ Public Module DeviceStandIn
             StartThread(Sub() ReadLines(devices(1), output, False))
             StartThread(Sub() SendNowAndThen(output))
         End If
+        Console.WriteLine("DeviceStandIn on " & String.Join(", ", devices))
         Thread.Sleep(Timeout.Infinite)
         Return 0
     End Function

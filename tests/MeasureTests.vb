@@ -1,0 +1,171 @@
+Imports System.IO
+Imports System.Threading
+
+''' <summary>
+''' J3 measure, J4 saving, J5 the serial monitor, J6 sending and J16 monitor mode, through the
+''' virtual port pair COM3/DEV3 with frames as the device stand-in builds them.
+''' </summary>
+Public Class MeasureTests
+    Private ReadOnly f As Form1 = TestProgram.Main
+
+    ''' <summary>Starts measuring at 0.1 sec, saving as p_save says, with channel 2 showing one decimal.</summary>
+    Private Sub StartMeasuring(p_save As Boolean)
+        Ui.Run(
+            Sub()
+                PanelTests.PlainScaling()
+                g_intDispPoint(2) = 1
+                f.chkFileSave.Checked = p_save
+                f.ToolStripMenuItem7.PerformClick()
+                f.cmdOpen.PerformClick()
+            End Sub)
+        TestProgram.Dev3.Clear()
+    End Sub
+
+    Private Sub StopMeasuring()
+        Ui.Run(Sub() f.cmdClose.PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub MeasureShowsFramesOnTheirPanelAndCountsRecords()
+        StartMeasuring(False)
+        Try
+            For n = 1 To 6
+                TestProgram.Dev3.Send(DeviceStandIn.Frame(2, 1200 + n))
+                Thread.Sleep(100)
+            Next
+            TestProgram.Dev3.Send("BAD FRAME" & vbCrLf)
+            Assert.True(Ui.WaitFor(Function() f.objDispPanel(1).lblVal.Text = "0.0"))
+            Assert.True(Ui.WaitFor(Function() Val(f.txtDataCount.Text) >= 3))
+            Assert.True(Ui.WaitFor(Function() f.txtMonitor.Text.Contains("■先頭が:でない->BAD FRAME")))
+            Ui.Run(
+                Sub()
+                    ' Channel 1 got nothing: its panel shows the drop.
+                    Assert.Equal("----", f.objDispPanel(0).lblVal.Text)
+                    Assert.Equal(g_col_DropBkCol.ToArgb, f.objDispPanel(0).lblVal.BackColor.ToArgb)
+                    Assert.True(f.SerialPort1.IsOpen)
+                End Sub)
+        Finally
+            StopMeasuring()
+        End Try
+        Ui.Run(
+            Sub()
+                Assert.False(f.SerialPort1.IsOpen)
+                Assert.True(f.cmdOpen.Enabled)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SavingWritesAFolderAndCsvPerRunWithARowPerTick()
+        Dim strSave = TestProgram.WorkDir & "\run"
+        Ui.Run(Sub() g_strSaveDirPath = strSave)
+        StartMeasuring(True)
+        Try
+            For n = 1 To 6
+                TestProgram.Dev3.Send(DeviceStandIn.Frame(2, 1200 + n))
+                Thread.Sleep(100)
+            Next
+            Assert.True(Ui.WaitFor(Function() Val(f.txtDataCount.Text) >= 4))
+        Finally
+            StopMeasuring()
+        End Try
+        Dim strStart = Ui.Run(Function() CDate(f.lblStartTime.Tag).ToString("yyyyMMdd-HHmmss"))
+        Dim strCsv = Path.Combine(TestProgram.WorkDir, $"run-{strStart}-1", $"run-{strStart}-1.CSV")
+        Dim lines = File.ReadAllLines(strCsv, Text.Encoding.GetEncoding(932))
+        Assert.StartsWith("計測開始時間,", lines(0))
+        Assert.Contains("ch数,4", lines)
+        Assert.Contains("サンプリング,0.1 sec", lines)
+        Assert.Contains("装置番号,,ch1,ch2,ch3,ch4,ch1,ch2,ch3,ch4,ch1,ch2,ch3,ch4,ch1,ch2,ch3,ch4", lines)
+        Dim rows = lines.SkipWhile(Function(l) Not l.StartsWith("単位,")).Skip(1).ToArray()
+        Assert.True(rows.Length >= 4)
+        For n = 0 To rows.Length - 1
+            Dim cells = rows(n).Split(","c)
+            Assert.Equal(CStr(n + 1), cells(0))
+            ' Channel 1 never sent: its sample is dropped and left empty.
+            Assert.Equal("", cells(2))
+        Next
+        Assert.Contains(rows, Function(r) r.Split(","c)(3) = "0")
+    End Sub
+
+    <Fact>
+    Public Sub SerialMonitorShowsLinesStampedOrDumpedAndSavesTheLog()
+        Dim strLog = Path.Combine(TestProgram.WorkDir, "LOG", Now.ToString("yyyyMMdd") & ".LOG")
+        StartMeasuring(False)
+        Try
+            Ui.Run(
+                Sub()
+                    f.Button5.PerformClick()
+                    f.chkTimeDisp.Checked = True
+                    f.chkDump.Checked = False
+                End Sub)
+            TestProgram.Dev3.Send(DeviceStandIn.Frame(3, 4321))
+            Assert.True(Ui.WaitFor(Function() Text.RegularExpressions.Regex.IsMatch(f.txtMonitor.Text, "\[\d\d:\d\d:\d\d\.\d{3}\] :0300003000004321")))
+            Ui.Run(Sub() f.chkDump.Checked = True)
+            TestProgram.Dev3.Send(DeviceStandIn.Frame(3, 4321))
+            Assert.True(Ui.WaitFor(Function() f.txtMonitor.Text.Contains("3A 30 33 30 30 30 30 33 30 30 30 30 30 34 33 32  "":030000300000432""")))
+            Ui.Run(Sub() f.LogSave.PerformClick())
+            Assert.Contains("3A 30 33 30 30 30 30 33", File.ReadAllText(strLog, Text.Encoding.GetEncoding(932)))
+            Ui.Run(Sub() f.Button5.PerformClick())
+            Assert.Equal("", Ui.Run(Function() f.txtMonitor.Text))
+
+            ' With the monitor off, each ■ message goes to the log file instead.
+            Ui.Run(Sub() f.chkDebug.Checked = False)
+            TestProgram.Dev3.Send("NOT A FRAME" & vbCrLf)
+            Assert.True(Ui.WaitFor(Function() File.ReadAllText(strLog, Text.Encoding.GetEncoding(932)).Contains("■先頭が:でない->NOT A FRAME")))
+            Assert.Equal("", Ui.Run(Function() f.txtMonitor.Text))
+        Finally
+            Ui.Run(
+                Sub()
+                    f.chkDebug.Checked = True
+                    f.chkDump.Checked = False
+                End Sub)
+            StopMeasuring()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SendWritesTheTextInShiftJisWithCr()
+        StartMeasuring(False)
+        Try
+            Ui.Run(
+                Sub()
+                    f.txtSend.Text = "送信テスト 12"
+                    f.btnSend.PerformClick()
+                End Sub)
+            Dim line = TestProgram.Dev3.ReadBytes()
+            Assert.Equal(Text.Encoding.GetEncoding(932).GetBytes("送信テスト 12" & vbCr), line)
+        Finally
+            StopMeasuring()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MonitorModeOpensThePortAndUpdatesPanelsOnEachFrame()
+        Ui.Run(
+            Sub()
+                Assert.True(f.cmdMonitor.Visible)
+                PanelTests.PlainScaling()
+                g_intDispPoint(2) = 1
+                g_chk_TempDisp = 1
+                f.cmdMonitor.PerformClick()
+                Assert.True(f.SerialPort1.IsOpen)
+                Assert.False(f.cmdOpen.Enabled)
+            End Sub)
+        Try
+            TestProgram.Dev3.Send(DeviceStandIn.Frame(2, 2345))
+            ' No sampling tick runs: the frame itself updates the panel.
+            Assert.True(Ui.WaitFor(Function() f.objDispPanel(1).lblVal.Text = "0.0"))
+            Assert.Equal("2345.00", Ui.Run(Function() f.objDispPanel(1).lblRFlevel.Text))
+        Finally
+            Ui.Run(
+                Sub()
+                    g_chk_TempDisp = 0
+                    f.cmdMonitor.PerformClick()
+                End Sub)
+        End Try
+        Ui.Run(
+            Sub()
+                Assert.False(f.SerialPort1.IsOpen)
+                Assert.Equal(0, f.l_flgMonitor)
+            End Sub)
+    End Sub
+End Class
