@@ -44,8 +44,11 @@ Module modDumpStr
             If LIB_iskanji(sbytTemp) Then
                 wBytes(0) = sbytTemp
                 wBytes(1) = p_Bytes(i)
-                strDMP = System.Text.Encoding.GetEncoding(932).GetString(wBytes)
+                ' Only the two bytes of the pair are decoded, and the trail byte is not shown again
+                ' on its own.
+                strDMP = System.Text.Encoding.GetEncoding(932).GetString(wBytes, 0, 2)
                 sbytTemp = 0
+                Kanji = 2
             Else
                 If Kanji = 0 Then
                     ' A lead byte with a following byte is decoded as one character. Kanji keeps

@@ -106,6 +106,9 @@ Public Class PortTests
             Assert.Contains("デバイスの読み込みに失敗しました。", Ui.Messages)
         Finally
             TestProgram.StopChild(pair)
+            ' socat, killed, leaves its links behind.
+            File.Delete(Path.Combine(TestProgram.WorkDir, "COM5"))
+            File.Delete(Path.Combine(TestProgram.WorkDir, "DEV5"))
             Ui.Run(
                 Sub()
                     f.再読み込みToolStripMenuItem.PerformClick()
