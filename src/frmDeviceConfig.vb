@@ -12,7 +12,7 @@ Public Class frmDeviceConfig
     Private Sub frmDeviceConfig_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         ' The default instance is shown again on each read, so the model is filled in every time.
         If Me.Visible Then
-            lblModel.Text = IIf(device >= 0 And device <= UBound(l_strModel), l_strModel(device), "?")
+            lblModel.Text = l_strModel(device)
         End If
     End Sub
 

@@ -21,6 +21,14 @@ Public Class MeasureTests
         TestProgram.Dev3.Clear()
     End Sub
 
+    ''' <summary>Sends six frames of channel 2, 0.1 sec apart.</summary>
+    Private Sub SendChannel2Frames()
+        For n = 1 To 6
+            TestProgram.Dev3.Send(DeviceStandIn.Frame(2, 1200 + n))
+            Thread.Sleep(100)
+        Next
+    End Sub
+
     Private Sub StopMeasuring()
         Ui.Run(Sub() f.cmdClose.PerformClick())
     End Sub
@@ -29,10 +37,7 @@ Public Class MeasureTests
     Public Sub MeasureShowsFramesOnTheirPanelAndCountsRecords()
         StartMeasuring(False)
         Try
-            For n = 1 To 6
-                TestProgram.Dev3.Send(DeviceStandIn.Frame(2, 1200 + n))
-                Thread.Sleep(100)
-            Next
+            SendChannel2Frames()
             TestProgram.Dev3.Send("BAD FRAME" & vbCrLf)
             Assert.True(Ui.WaitFor(Function() f.objDispPanel(1).lblVal.Text = "0.0"))
             Assert.True(Ui.WaitFor(Function() Val(f.txtDataCount.Text) >= 3))
@@ -60,10 +65,7 @@ Public Class MeasureTests
         Ui.Run(Sub() g_strSaveDirPath = strSave)
         StartMeasuring(True)
         Try
-            For n = 1 To 6
-                TestProgram.Dev3.Send(DeviceStandIn.Frame(2, 1200 + n))
-                Thread.Sleep(100)
-            Next
+            SendChannel2Frames()
             Assert.True(Ui.WaitFor(Function() Val(f.txtDataCount.Text) >= 4))
         Finally
             StopMeasuring()

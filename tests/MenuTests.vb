@@ -58,22 +58,30 @@ Public Class MenuTests
             End Sub)
     End Sub
 
-    <Fact>
-    Public Sub SettingsOkWritesTheIniAndRebuildsThePanels()
+    ''' <summary>
+    ''' Opens 設定 with p_chanIndex chosen as the channel count, channel 1's ID, the drop count and
+    ''' the record limit filled in, and presses OK.
+    ''' </summary>
+    Private Sub Settings(p_chanIndex As Integer, p_strID As String, p_strDropCnt As String, p_strRecordMax As String)
         Ui.OnDialog(Of frmSetting)(
             Sub(dlg)
-                dlg.cmbValidChan.SelectedIndex = 1
+                dlg.cmbValidChan.SelectedIndex = p_chanIndex
                 dlg.ComboBox1.SelectedIndex = 0
-                dlg.txtID.Text = "11"
+                dlg.txtID.Text = p_strID
                 dlg.cmdChange.PerformClick()
-                dlg.txtDropCnt.Text = "1005"
-                dlg.txtRecordMax.Text = "50000"
+                dlg.txtDropCnt.Text = p_strDropCnt
+                dlg.txtRecordMax.Text = p_strRecordMax
                 dlg.cmdOk.PerformClick()
             End Sub)
+        Ui.Run(Sub() f.ToolStripMenuItem4.PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub SettingsOkWritesTheIniAndRebuildsThePanels()
         Try
+            Settings(1, "11", "1005", "50000")
             Ui.Run(
                 Sub()
-                    f.ToolStripMenuItem4.PerformClick()
                     Assert.Equal(2, g_maxChannel)
                     Assert.Equal("ch1=011", f.objDispPanel(0).lblName.Text)
                     Assert.Null(f.objDispPanel(2))
@@ -93,17 +101,7 @@ Public Class MenuTests
                     Assert.Equal(1UI, g_RecordMax)
                 End Sub)
         Finally
-            Ui.OnDialog(Of frmSetting)(
-                Sub(dlg)
-                    dlg.cmbValidChan.SelectedIndex = 3
-                    dlg.ComboBox1.SelectedIndex = 0
-                    dlg.txtID.Text = "1"
-                    dlg.cmdChange.PerformClick()
-                    dlg.txtDropCnt.Text = "3"
-                    dlg.txtRecordMax.Text = "32000"
-                    dlg.cmdOk.PerformClick()
-                End Sub)
-            Ui.Run(Sub() f.ToolStripMenuItem4.PerformClick())
+            Settings(3, "1", "3", "32000")
         End Try
         Ui.Run(Sub() Assert.Equal("ch1=001", f.objDispPanel(0).lblName.Text))
     End Sub

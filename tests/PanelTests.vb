@@ -5,6 +5,12 @@ Public Class PanelTests
         g_sglKeisuVal(1) = 1 : g_sglOff1Val(1) = 0 : g_sglOff2Val(1) = 0 : g_intDispPoint(1) = -1
     End Sub
 
+    ''' <summary>Clicks channel 1's 変換... cell in the grid, as a user does.</summary>
+    Friend Shared Sub ClickScaleCell(p_grid As frmTaniKeisuMinMax)
+        Dim onClick = GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        onClick.Invoke(p_grid.DataGridView1, {New DataGridViewCellEventArgs(6, 0)})
+    End Sub
+
     <Fact>
     Public Sub MovingAverageShowsTheMeanOfTheLastValues()
         Dim f = TestProgram.Main
@@ -48,8 +54,7 @@ Public Class PanelTests
                         calc.txtMinAfter.Text = "0" : calc.txtMaxAfter.Text = "100"
                         calc.cmdOk.PerformClick()
                     End Sub)
-                Dim onClick = GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                onClick.Invoke(grid.DataGridView1, {New DataGridViewCellEventArgs(6, 0)})
+                ClickScaleCell(grid)
                 Assert.Equal("6.25", grid.DataGridView1.Rows(0).Cells(3).Value)
                 grid.cmdOk.PerformClick()
             End Sub)
