@@ -344,7 +344,7 @@ Partial Public Class Form1
         End If
         ' The minimum length is 8 + 1 + 48 + 1 + 2 + 2 = 62 characters, colon included.
         If p_strRecv.Length < (8 + 1 + 12 * 4 + 1 + 2 + 2) Then
-            delegeteTxtRecv_Append("■先頭が:でない->" & p_strRecv)
+            delegeteTxtRecv_Append("■データ長不足->" & p_strRecv)
             Return -1
         End If
 
@@ -387,7 +387,6 @@ Partial Public Class Form1
             strMark = p_strRecv.Chars(ichannel).ToString
             strMark &= p_strRecv.Chars(ichannel + 1).ToString
             iVal = CInt(Val("&H" & strMark))
-            txtFileName.Text = iVal.ToString
 
             ' Byte index of the pair: ichannel 1 gives byte 0, 3 gives byte 1, 5 gives byte 2, and
             ' so on.
@@ -586,6 +585,8 @@ Partial Public Class Form1
         End If
         Console.Write("<< CH:" & itemp & " m_DispVal  ")
         objDispPanel(itemp).m_RecvData = p_strRecv
+        objDispPanel(itemp).SetPanelDatas(sworkString, strChName, strCorver, _
+                                          strCorfficient, strUnit, CALL_TYPE.C_CALL_RECV, strCorResult)
         '測定値を送信する
         If (g_chk_CompareEach And (g_selMonoStickSendTiming = 1)) Or l_flgMonitor Then
             ' These flag arrays are indexed from 1 and the panels from 0, hence itemp + 1.
@@ -594,8 +595,6 @@ Partial Public Class Form1
                 RS_CompData_Out(itemp)
             End If
         End If
-        objDispPanel(itemp).SetPanelDatas(strUnit, strChName, strCorver, _
-                                          strCorfficient, sworkString, CALL_TYPE.C_CALL_RECV, strCorResult)
         Console.Write(vbCrLf & ">>" & vbCrLf)
 
         ' A value of 1 is the continuous marker set by SetSamplingMSEC. In that mode MyClock runs

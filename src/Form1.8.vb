@@ -141,8 +141,9 @@ Partial Public Class Form1
                 m_MinVal = p_DispVal
             End If
             m_RFlevel = p_RfLevel
-            ' A temperature with no leading number becomes 0.00.
-            m_Temp = Format(Val(p_Temp), "##0.00")
+            ' A temperature of "-" (none received) is kept as it is; any other text with no leading
+            ' number becomes 0.00.
+            m_Temp = IIf(p_Temp = "-", p_Temp, Format(Val(p_Temp), "##0.00"))
             m_BattLevel = p_BattLevel
             m_DataUpdate = True
             m_LogTime = Now    ';2016.8.23(現在の日時を設定)

@@ -8,7 +8,10 @@ Imports System.Threading
 Public Class MeasureTests
     Private ReadOnly f As Form1 = TestProgram.Main
 
-    ''' <summary>Starts measuring at 0.1 sec, saving as p_save says, with channel 2 showing one decimal.</summary>
+    ''' <summary>
+    ''' Starts measuring at 0.1 sec, saving as p_save says, with channel 2 showing one decimal and
+    ''' every min/max cleared.
+    ''' </summary>
     Private Sub StartMeasuring(p_save As Boolean)
         Ui.Run(
             Sub()
@@ -17,6 +20,7 @@ Public Class MeasureTests
                 f.chkFileSave.Checked = p_save
                 f.ToolStripMenuItem7.PerformClick()
                 f.cmdOpen.PerformClick()
+                f.cmdMinMaxClear.PerformClick()
             End Sub)
         TestProgram.Dev3.Clear()
     End Sub
@@ -35,15 +39,20 @@ Public Class MeasureTests
 
     <Fact>
     Public Sub MeasureShowsFramesOnTheirPanelAndCountsRecords()
+        Ui.Run(Sub() f.txtFileName.Text = "measure")
         StartMeasuring(False)
         Try
             SendChannel2Frames()
             TestProgram.Dev3.Send("BAD FRAME" & vbCrLf)
-            Assert.True(Ui.WaitFor(Function() f.objDispPanel(1).lblVal.Text = "0.0"))
+            ' Channel 2 shows its last reading with one decimal, and the lowest and highest.
+            Assert.True(Ui.WaitFor(Function() f.objDispPanel(1).lblVal.Text = "1206.0"))
             Assert.True(Ui.WaitFor(Function() Val(f.txtDataCount.Text) >= 3))
             Assert.True(Ui.WaitFor(Function() f.txtMonitor.Text.Contains("■先頭が:でない->BAD FRAME")))
             Ui.Run(
                 Sub()
+                    Assert.Equal("1201.0", f.objDispPanel(1).lblMin.Text)
+                    Assert.Equal("1206.0", f.objDispPanel(1).lblMax.Text)
+                    Assert.Equal("measure", f.txtFileName.Text)
                     ' Channel 1 got nothing: its panel shows the drop.
                     Assert.Equal("----", f.objDispPanel(0).lblVal.Text)
                     Assert.Equal(g_col_DropBkCol.ToArgb, f.objDispPanel(0).lblVal.BackColor.ToArgb)
@@ -62,13 +71,18 @@ Public Class MeasureTests
     <Fact>
     Public Sub SavingWritesAFolderAndCsvPerRunWithARowPerTick()
         Dim strSave = TestProgram.WorkDir & "\run"
-        Ui.Run(Sub() g_strSaveDirPath = strSave)
+        Ui.Run(
+            Sub()
+                g_strSaveDirPath = strSave
+                g_chk_TempDisp = 1
+            End Sub)
         StartMeasuring(True)
         Try
             SendChannel2Frames()
             Assert.True(Ui.WaitFor(Function() Val(f.txtDataCount.Text) >= 4))
         Finally
             StopMeasuring()
+            Ui.Run(Sub() g_chk_TempDisp = 0)
         End Try
         Dim strStart = Ui.Run(Function() CDate(f.lblStartTime.Tag).ToString("yyyyMMdd-HHmmss"))
         Dim strCsv = Path.Combine(TestProgram.WorkDir, $"run-{strStart}-1", $"run-{strStart}-1.CSV")
@@ -76,16 +90,20 @@ Public Class MeasureTests
         Assert.StartsWith("計測開始時間,", lines(0))
         Assert.Contains("ch数,4", lines)
         Assert.Contains("サンプリング,0.1 sec", lines)
-        Assert.Contains("装置番号,,ch1,ch2,ch3,ch4,ch1,ch2,ch3,ch4,ch1,ch2,ch3,ch4,ch1,ch2,ch3,ch4", lines)
-        Dim rows = lines.SkipWhile(Function(l) Not l.StartsWith("単位,")).Skip(1).ToArray()
+        Assert.Contains("装置番号,," & String.Join(",", Enumerable.Repeat("ch1,ch2,ch3,ch4", 5)), lines)
+        Dim rows = lines.SkipWhile(Function(l) Not l.StartsWith("単位,")).Skip(1).Select(Function(l) l.Split(","c)).ToArray()
         Assert.True(rows.Length >= 4)
         For n = 0 To rows.Length - 1
-            Dim cells = rows(n).Split(","c)
-            Assert.Equal(CStr(n + 1), cells(0))
+            Assert.Equal(CStr(n + 1), rows(n)(0))
             ' Channel 1 never sent: its sample is dropped and left empty.
-            Assert.Equal("", cells(2))
+            Assert.Equal("", rows(n)(2))
+            ' Channel 2's value cells hold the readings its frames carried; no temperature came, saved as -999.
+            If rows(n)(3) <> "" Then
+                Assert.InRange(CInt(rows(n)(3)), 1201, 1206)
+                Assert.Equal("-999", rows(n)(19))
+            End If
         Next
-        Assert.Contains(rows, Function(r) r.Split(","c)(3) = "0")
+        Assert.True(rows.Select(Function(r) r(3)).Where(Function(c) c <> "").Distinct().Count() >= 2)
     End Sub
 
     <Fact>
@@ -145,18 +163,20 @@ Public Class MeasureTests
         Ui.Run(
             Sub()
                 Assert.True(f.cmdMonitor.Visible)
-                PanelTests.PlainScaling()
-                g_intDispPoint(2) = 1
+                PanelTests.PlainScaling(2)
                 g_chk_TempDisp = 1
                 f.cmdMonitor.PerformClick()
                 Assert.True(f.SerialPort1.IsOpen)
                 Assert.False(f.cmdOpen.Enabled)
             End Sub)
         Try
-            TestProgram.Dev3.Send(DeviceStandIn.Frame(2, 2345))
-            ' No sampling tick runs: the frame itself updates the panel.
-            Assert.True(Ui.WaitFor(Function() f.objDispPanel(1).lblVal.Text = "0.0"))
-            Assert.Equal("2345.00", Ui.Run(Function() f.objDispPanel(1).lblRFlevel.Text))
+            ' No sampling tick runs: each frame itself updates the panel, with the default scaling
+            ' its reading as it came, and no temperature.
+            For Each intReading In {1234, 2345}
+                TestProgram.Dev3.Send(DeviceStandIn.Frame(2, intReading))
+                Assert.True(Ui.WaitFor(Function() f.objDispPanel(1).lblVal.Text = CStr(intReading)))
+            Next
+            Assert.Equal("-", Ui.Run(Function() f.objDispPanel(1).lblRFlevel.Text))
         Finally
             Ui.Run(
                 Sub()

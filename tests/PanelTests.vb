@@ -1,8 +1,8 @@
 ''' <summary>J8 moving average and J9 the per-channel table with its scale conversion.</summary>
 Public Class PanelTests
-    ''' <summary>Gives channel 1 the default scaling: the received value is shown as it is.</summary>
-    Friend Shared Sub PlainScaling()
-        g_sglKeisuVal(1) = 1 : g_sglOff1Val(1) = 0 : g_sglOff2Val(1) = 0 : g_intDispPoint(1) = -1
+    ''' <summary>Gives a channel (1 unless named) the default scaling: the received value is shown as it is.</summary>
+    Friend Shared Sub PlainScaling(Optional p_ch As Integer = 1)
+        g_sglKeisuVal(p_ch) = 1 : g_sglOff1Val(p_ch) = 0 : g_sglOff2Val(p_ch) = 0 : g_intDispPoint(p_ch) = -1
     End Sub
 
     ''' <summary>Clicks channel 1's 変換... cell in the grid, as a user does.</summary>
@@ -16,27 +16,28 @@ Public Class PanelTests
         Dim f = TestProgram.Main
         Ui.OnDialog(Of frmKeisuInput)(
             Sub(dlg)
-                dlg.txtTaniInput.Text = "3"
+                dlg.txtTaniInput.Text = "2"
                 dlg.cmdOk.PerformClick()
             End Sub)
         Ui.Run(
             Sub()
                 f.移動平均設定AToolStripMenuItem.PerformClick()
-                Assert.Equal(3, g_ave_max)
+                Assert.Equal(2, g_ave_max)
                 PlainScaling()
                 Dim panel = f.objDispPanel(0)
                 panel.SetFormDefaultText(7)
                 f.chkDispType.Checked = True
                 Try
-                    For Each strVal In {"10", "20", "30", "70"}
-                        panel.SetPanelDatas(strVal, "", "80", "3.0", "", Form1.CALL_TYPE.C_CALL_RECV, "")
+                    ' Channel 1's frames, each followed by a sampling tick.
+                    For Each intReading In {1000, 2000, 3000, 7000}
+                        f.RecvAnalize_KDM_ZB(DeviceStandIn.Frame(1, intReading))
                         panel.DispPanelDatas(True, CallType.Get)
                     Next
-                    Assert.Equal("40", panel.lblVal.Text)
+                    Assert.Equal("5000", panel.lblVal.Text)
                     f.chkDispType.Checked = False
-                    panel.SetPanelDatas("70", "", "80", "3.0", "", Form1.CALL_TYPE.C_CALL_RECV, "")
+                    f.RecvAnalize_KDM_ZB(DeviceStandIn.Frame(1, 7000))
                     panel.DispPanelDatas(True, CallType.Get)
-                    Assert.Equal("70", panel.lblVal.Text)
+                    Assert.Equal("7000", panel.lblVal.Text)
                 Finally
                     f.chkDispType.Checked = False
                 End Try

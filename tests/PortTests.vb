@@ -25,6 +25,7 @@ Public Class PortTests
                 dlg.txtHystelisis.Text = "5"
                 dlg.chkLimit.Checked = True
                 dlg.chkRsOutput.Checked = True
+                dlg.optSendTiming1.Checked = True
                 dlg.cmdOk.PerformClick()
             End Sub)
         Try
@@ -37,6 +38,7 @@ Public Class PortTests
                     Assert.Equal(1, g_chkValidRsOut(2))
                     Assert.Equal(50.0F, g_sglUpperLimit(2))
                     Assert.Equal(5.0F, g_sglHysteresis(2))
+                    Assert.Equal(1, g_selMonoStickSendTiming)
                     PanelTests.PlainScaling()
                     g_intDispPoint(2) = 1
                     f.chkFileSave.Checked = False
@@ -49,16 +51,18 @@ Public Class PortTests
                 TestProgram.Dev3.Send(DeviceStandIn.Frame(2, 1234))
                 Thread.Sleep(100)
             Next
-            ' Channel 2 shows 0.0, under its lower limit: the reply says LO.
+            ' Channel 2 shows 1234.0, over its upper limit: its panel takes the upper-limit colour
+            ' and the reply to the first frame already says HI.
             Dim reply = TestProgram.Dev4.ReadLine()
-            Assert.StartsWith(":01A0820004000CFF01302B303031322E3334313030303232303130", reply)
+            Assert.StartsWith(":01A0820004000CFF01302B303031322E3334313030303232313030", reply)
+            Assert.True(Ui.WaitFor(Function() f.objDispPanel(1).lblVal.BackColor = g_col_UpperLimitBkCol))
             TestProgram.Dev4.Send("FROM OUT" & vbCrLf)
             Assert.True(Ui.WaitFor(Function() f.txtMonitor.Text.Contains("<2>FROM OUT")))
         Finally
             Ui.Run(
                 Sub()
                     f.cmdClose.PerformClick()
-                    g_chkUpperLimit(2) = 0 : g_chkLowerLimit(2) = 0 : g_chkValidRsOut(2) = 0
+                    g_chkUpperLimit(2) = 0 : g_chkLowerLimit(2) = 0 : g_chkValidRsOut(2) = 0 : g_selMonoStickSendTiming = 0
                 End Sub)
             SetCompareMode(False)
         End Try

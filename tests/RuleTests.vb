@@ -25,7 +25,7 @@ Public Class RuleTests
                     Assert.Equal(-1, f.RecvAnalize_KDM_ZB(strFrame.Substring(0, 59)))
                     Assert.Equal(-1, f.RecvAnalize_KDM_ZB(strBadSum))
                     Assert.Contains("■先頭が:でない->X" & strFrame.Substring(1), f.txtMonitor.Text)
-                    Assert.Contains("■先頭が:でない->" & strFrame.Substring(0, 59), f.txtMonitor.Text)
+                    Assert.Contains("■データ長不足->" & strFrame.Substring(0, 59), f.txtMonitor.Text)
                     Assert.Contains("■SUM不一致(0x", f.txtMonitor.Text)
                     ' The bad sum marks the next sample of a channel without data as another error, once.
                     f.objDispPanel(2).DispPanelDatas(True, CallType.Get)
@@ -145,17 +145,18 @@ Public Class RuleTests
         Dim upper = g_sglUpperLimit.Clone(), lower = g_sglLowerLimit.Clone(), hys = g_sglHysteresis.Clone()
         Dim chkUpper = g_chkUpperLimit.Clone(), chkOut = g_chkValidRsOut.Clone()
         Dim replies As New List(Of String)
+        Dim frames = {5500, 4800, 4400, 800, 1200, 1600}.Select(Function(r) DeviceStandIn.Frame(1, r)).ToArray()
         Try
             WithOutputPort(
                 Sub()
                     g_chk_CompareEach = 1 : g_selMonoStickSendTiming = 1
                     g_chkValidRsOut(1) = 1 : g_chkUpperLimit(1) = 1
-                    g_sglUpperLimit(1) = 50 : g_sglLowerLimit(1) = 10 : g_sglHysteresis(1) = 5
+                    g_sglUpperLimit(1) = 5000 : g_sglLowerLimit(1) = 1000 : g_sglHysteresis(1) = 500
                     f.objDispPanel(0).m_old_CompOut = Form1.COMP_OUT.C_OUT_NON
-                    ' The reply compares the value shown before the frame arrived.
-                    For Each strShown In {"55", "48", "44", "8", "12", "16"}
-                        f.objDispPanel(0).m_DispVal = strShown
-                        f.RecvAnalize_KDM_ZB(DeviceStandIn.Frame(1, 1234))
+                    PanelTests.PlainScaling()
+                    ' Each reply judges the reading of the frame it answers.
+                    For Each strFrame In frames
+                        f.RecvAnalize_KDM_ZB(strFrame)
                     Next
                 End Sub)
             For n = 1 To 6
@@ -166,15 +167,16 @@ Public Class RuleTests
             g_sglUpperLimit = upper : g_sglLowerLimit = lower : g_sglHysteresis = hys
             g_chkUpperLimit = chkUpper : g_chkValidRsOut = chkOut
         End Try
-        ' Header with the command plus 80h, pair 14, the option-0 and option-1 records echoed,
-        ' option 2 as the HI, LO and GO flags, the end mark, then the checksum.
-        Dim strHead = ":01A0810004000CFF01" & "302B303031322E3334" & "3130303031" & "32"
+        ' Header with the command plus 80h, pair 14, the frame's option-0 and option-1 records
+        ' echoed, option 2 as the HI, LO and GO flags, the end mark, then the checksum.
+        Dim intFlags = 49
         Dim hi = "313030", lo = "303130", go = "303031"
-        Assert.Equal({hi, hi, go, lo, lo, go}, replies.Select(Function(r) r.Substring(strHead.Length, 6)))
-        For Each strReply In replies
-            Assert.StartsWith(strHead, strReply)
-            Assert.Equal("5C", strReply.Substring(strHead.Length + 6, 2))
-            Assert.Equal(strHead.Length + 10, strReply.Length)
+        Assert.Equal({hi, hi, go, lo, lo, go}, replies.Select(Function(r) r.Substring(intFlags, 6)))
+        For n = 0 To replies.Count - 1
+            Dim strReply = replies(n)
+            Assert.Equal(":01A0810004000CFF01" & frames(n).Substring(31, 30), strReply.Substring(0, intFlags))
+            Assert.Equal("5C", strReply.Substring(intFlags + 6, 2))
+            Assert.Equal(intFlags + 10, strReply.Length)
             Dim intSum = 0
             For i = 1 To strReply.Length - 2 Step 2
                 intSum += Convert.ToInt32(strReply.Substring(i, 2), 16)
