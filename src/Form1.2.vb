@@ -126,7 +126,6 @@ Partial Public Class Form1
             Me.chkDebug.Checked = True
             Me.FormBorderStyle = Windows.Forms.FormBorderStyle.Sizable
         Else
-            Me.Size = New System.Drawing.Size(961, 676)
             Me.FormBorderStyle = Windows.Forms.FormBorderStyle.Fixed3D
         End If  'Val(g_strDebugLevel) > 0
 
