@@ -142,8 +142,7 @@ Partial Public Class Form1
                 For l_y = 0 To l_cnt2 - 1
                     For l_x = 0 To l_cnt
                         If l_y = 0 Then
-                            ' The upper and lower limit arrays are indexed from 1 per channel,
-                            ' while g_sglBattLevelLimit below is indexed from 0.
+                            ' The limit arrays are indexed from 1 per channel.
                             If g_chkUpperLimit(l_x + 1) Then
                                 l_strValue = Format$(g_sglUpperLimit(l_x + 1))
                             Else
@@ -178,9 +177,9 @@ Partial Public Class Form1
 
                 l_strValue = ""
                 For l_x = 0 To l_cnt
-                    l_strValue = l_strValue & ", " & Format$(g_sglBattLevelLimit(l_x))
+                    l_strValue = l_strValue & ", " & Format$(g_sglBattLevelLimit(l_x + 1))
                 Next l_x
-                l_strBuffer = l_strBuffer & "電池警告" & l_strValue & vbNewLine
+                l_strBuffer = l_strBuffer & "電池警告," & l_strValue & vbNewLine
 
                 l_strBuffer = l_strBuffer & "電波警告," & Format$(g_sglRFlevelLimit) & vbNewLine
                 l_strBuffer = l_strBuffer & "データ連続欠落検出," & Format$(g_intDropCnt) & vbNewLine
@@ -255,8 +254,8 @@ Partial Public Class Form1
                     g_g_chk_TempDisp = 3
                 End If
 
-                ' This row starts with two cells, unit and date-time. A data row has the same lead
-                ' only when g_chkTimeSave adds its time cell.
+                ' This row starts with two cells, unit and date-time. A data row has the same lead,
+                ' with the time cell left empty when g_chkTimeSave is off.
                 For l_y = 0 To g_g_chk_TempDisp
                     For l_x = 0 To l_cnt
                         If l_y = 0 Then
@@ -308,6 +307,8 @@ Partial Public Class Form1
                         If g_chk_TimeMsecSave Then   '.MSECチェックボックスがTrueの時
                             l_strBuffer = l_strBuffer & "." & Format$(l_dateTimeValue.Millisecond, "000")
                         End If
+                    Else
+                        l_strBuffer = l_strBuffer & ","
                     End If
 
                     Dim dat_t As Date = l_dateTimeDatas(l_y)

@@ -89,6 +89,7 @@ Public Class frmSetting
         chkSaveErrNo.Checked = IIf(g_FileSaveCSV_Err_Info <> 0, True, False)
 
         chkEachCompare.Checked = IIf(g_chk_CompareEach <> 0, True, False)
+        chkMonitor.Checked = IIf(g_chkMonitor <> 0, True, False)
 
         txtRecordMax.Text = Str(g_RecordMax)
         chkFolderInFiles2man.Checked = IIf((g_FolderInFiles2man <> 0), True, False)
@@ -147,6 +148,7 @@ Public Class frmSetting
         g_FileSaveCSV_Err_Info = IIf(chkSaveErrNo.Checked, 1, 0)
 
         g_chk_CompareEach = l_chk_CompareEach
+        g_chkMonitor = IIf(chkMonitor.Checked, 1, 0)
         Dim dblRecordMax As Double = Val(txtRecordMax.Text)
         ' Limited to 1..32000 as the label states, e.g. empty text gives 1 and "50000" gives
         ' 32000.

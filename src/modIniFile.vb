@@ -55,10 +55,10 @@ Module modIniFile
     ''' whatever they held before.
     ''' </summary>
     Public Function GetProfileDatas(p_obj As Object, p_iniFilePath As String) As Integer
-        ' One buffer serves every read and each call replaces its contents. Values longer than 255
-        ' characters are cut. For example, 33 values of 8 characters plus 32 commas come to 296
-        ' characters, so the tail of such a list is lost.
-        Dim l_returned_string As New StringBuilder(256)
+        ' One buffer serves every read and each call replaces its contents. It has room for the
+        ' longest list written: 33 numbers of up to 13 characters (-1.234568E+07) and 32 commas
+        ' come to 461 characters.
+        Dim l_returned_string As New StringBuilder(1024)
         Dim strTmp As String
 
         Dim l_cnt As Integer
@@ -341,6 +341,7 @@ Module modIniFile
             WritePrivateProfileString(C_STR_SETTING, "Unit", strTmp, p_iniFilePath)
             strTmp = StringArrayToString(g_strTaniComment)
             WritePrivateProfileString(C_STR_SETTING, "TaniComment", strTmp, p_iniFilePath)
+            WritePrivateProfileString(C_STR_SETTING, "Monitor", Format$(g_chkMonitor, ""), p_iniFilePath)
             WritePrivateProfileString(C_STR_SETTING, "DropCnt", Format$(g_intDropCnt, ""), p_iniFilePath)
 
             strTmp = IntegerArrayToString(g_chkUpperLimit)

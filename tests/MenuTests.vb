@@ -9,7 +9,7 @@ Imports System.Threading
 Public Class MenuTests
     Private ReadOnly f As Form1 = TestProgram.Main
 
-    Private Function IniValue(p_key As String) As String
+    Friend Shared Function IniValue(p_key As String) As String
         Dim returned As New Text.StringBuilder(256)
         GetPrivateProfileString(C_STR_SETTING, p_key, "", returned, returned.Capacity, TestProgram.IniPath)
         Return returned.ToString

@@ -207,11 +207,15 @@ Public Class RuleTests
     Public Sub SavingWrapsAtTheRecordLimitIntoFilesAndFolders()
         Dim strSave = TestProgram.WorkDir & "\wrap"
         Dim old As (String, Long, UInteger, Integer, UInteger) = Nothing
+        Dim oldTimeSave = g_chkTimeSave, oldBatt = g_sglBattLevelLimit.Clone()
         Ui.Run(
             Sub()
                 old = (g_strSaveDirPath, g_samp_m_sec, g_RecordMax, g_FolderInFiles2man, g_CompactHeader)
                 g_strSaveDirPath = strSave
                 g_RecordMax = 2 : g_FolderInFiles2man = 2 : g_CompactHeader = 1
+                ' Rows without their time, and a battery limit of its own for each channel.
+                g_chkTimeSave = 0
+                g_sglBattLevelLimit(1) = 2.1F : g_sglBattLevelLimit(2) = 2.2F : g_sglBattLevelLimit(3) = 2.3F : g_sglBattLevelLimit(4) = 2.4F
                 ' No sampling timer: each MyClock call below is one tick.
                 g_samp_m_sec = 1
                 PanelTests.PlainScaling()
@@ -232,6 +236,7 @@ Public Class RuleTests
                     f.cmdClose.PerformClick()
                     g_strSaveDirPath = old.Item1 : g_samp_m_sec = old.Item2 : g_RecordMax = old.Item3
                     g_FolderInFiles2man = old.Item4 : g_CompactHeader = old.Item5
+                    g_chkTimeSave = oldTimeSave : g_sglBattLevelLimit = oldBatt
                 End Try
             End Sub)
         ' Two files a folder; the third file, after the second wrap, starts a new folder.
@@ -246,13 +251,15 @@ Public Class RuleTests
         Dim first = read(folders(0), "-1.CSV")
         Assert.StartsWith("計測開始時間,", first(0))
         Assert.DoesNotContain(first, Function(l) l.StartsWith("電池警告"))
-        Assert.Contains(read(folders(0), "-1.h"), Function(l) l.StartsWith("電池警告"))
+        ' Each channel's battery limit stands under its channel, as the limit rows have theirs.
+        Assert.Contains("電池警告,, 2.1, 2.2, 2.3, 2.4", read(folders(0), "-1.h"))
         Dim second = read(folders(0), "-2.CSV")
         Assert.StartsWith("装置番号,", second(0))
-        ' A row per record up to the limit; a dropped sample is left empty.
+        ' A row per record up to the limit, its time cell empty; a dropped sample is left empty.
         For Each rows In {first, second}
             Dim data = rows.SkipWhile(Function(l) Not l.StartsWith("単位,")).Skip(1).Select(Function(l) l.Split(","c)).ToArray()
             Assert.Equal({"1", "2"}, data.Select(Function(r) r(0)))
+            Assert.Equal({"", ""}, data.Select(Function(r) r(1)))
             Assert.Equal({"7", ""}, data.Select(Function(r) r(2)))
             Assert.Equal({"", ""}, data.Select(Function(r) r(3)))
         Next

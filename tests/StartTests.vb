@@ -75,6 +75,10 @@ Public Class StartTests
 
                     g_strComPortName = "COM7"
                     g_strTaniComment(2) = "温度"
+                    ' A list of 33 values longer than 255 characters comes back whole.
+                    For i = 0 To 32
+                        g_sglUpperLimit(i) = 1000.125F + i
+                    Next
                     g_sglUpperLimit(3) = 12.5F
                     g_chan_id_list(4) = 77
                     g_strMenuSamp = "10 sec"
@@ -88,6 +92,7 @@ Public Class StartTests
                     Assert.Equal("温度", g_strTaniComment(2))
                     Assert.Equal("圧力", g_strTaniComment(3))
                     Assert.Equal(12.5F, g_sglUpperLimit(3))
+                    Assert.Equal(1032.125F, g_sglUpperLimit(32))
                     Assert.Equal(77, g_chan_id_list(4))
                     Assert.Equal("10 sec", g_strMenuSamp)
                     Assert.Equal(Color.Blue.ToArgb, g_col_DropBkCol.ToArgb)

@@ -42,7 +42,7 @@ Friend Module TestProgram
         Dev3 = New DevicePort("DEV3")
         Dev4 = New DevicePort("DEV4")
         File.WriteAllText(IniPath, "[COM]" & vbCrLf & "Port=COM3" & vbCrLf & "PortOut=COM4" & vbCrLf &
-                          "[SETTING]" & vbCrLf & "MaxChannel=4" & vbCrLf & "DebugLevel=1" & vbCrLf & "Monitor=1" & vbCrLf)
+                          "[SETTING]" & vbCrLf & "MaxChannel=4" & vbCrLf & "DebugLevel=1" & vbCrLf)
         SerialEventHost.SerialEventPump.Start()
         ShowMain()
     End Sub
