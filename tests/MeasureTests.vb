@@ -161,12 +161,7 @@ Public Class MeasureTests
     <Fact>
     Public Sub MonitorModeOpensThePortAndUpdatesPanelsOnEachFrame()
         ' 設定's モニタ機能 shows the モニタ button and is kept in the INI.
-        Ui.OnDialog(Of frmSetting)(
-            Sub(dlg)
-                dlg.chkMonitor.Checked = True
-                dlg.cmdOk.PerformClick()
-            End Sub)
-        Ui.Run(Sub() f.ToolStripMenuItem4.PerformClick())
+        MenuTests.Settings(Sub(dlg) dlg.chkMonitor.Checked = True)
         Assert.Equal("1", MenuTests.IniValue("Monitor"))
         Ui.Run(
             Sub()

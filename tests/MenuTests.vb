@@ -58,12 +58,22 @@ Public Class MenuTests
             End Sub)
     End Sub
 
+    ''' <summary>Opens 設定 through its menu item, lets p_fill fill it in, and presses OK.</summary>
+    Friend Shared Sub Settings(p_fill As Action(Of frmSetting))
+        Ui.OnDialog(Of frmSetting)(
+            Sub(dlg)
+                p_fill(dlg)
+                dlg.cmdOk.PerformClick()
+            End Sub)
+        Ui.Run(Sub() TestProgram.Main.ToolStripMenuItem4.PerformClick())
+    End Sub
+
     ''' <summary>
     ''' Opens 設定 with p_chanIndex chosen as the channel count, channel 1's ID, the drop count and
     ''' the record limit filled in, and presses OK.
     ''' </summary>
     Private Sub Settings(p_chanIndex As Integer, p_strID As String, p_strDropCnt As String, p_strRecordMax As String)
-        Ui.OnDialog(Of frmSetting)(
+        Settings(
             Sub(dlg)
                 dlg.cmbValidChan.SelectedIndex = p_chanIndex
                 dlg.ComboBox1.SelectedIndex = 0
@@ -71,9 +81,7 @@ Public Class MenuTests
                 dlg.cmdChange.PerformClick()
                 dlg.txtDropCnt.Text = p_strDropCnt
                 dlg.txtRecordMax.Text = p_strRecordMax
-                dlg.cmdOk.PerformClick()
             End Sub)
-        Ui.Run(Sub() f.ToolStripMenuItem4.PerformClick())
     End Sub
 
     <Fact>

@@ -6,12 +6,7 @@ Public Class PortTests
     Private ReadOnly f As Form1 = TestProgram.Main
 
     Private Sub SetCompareMode(p_on As Boolean)
-        Ui.OnDialog(Of frmSetting)(
-            Sub(dlg)
-                dlg.chkEachCompare.Checked = p_on
-                dlg.cmdOk.PerformClick()
-            End Sub)
-        Ui.Run(Sub() f.ToolStripMenuItem4.PerformClick())
+        MenuTests.Settings(Sub(dlg) dlg.chkEachCompare.Checked = p_on)
     End Sub
 
     <Fact>
