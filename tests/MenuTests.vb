@@ -98,16 +98,8 @@ Public Class MenuTests
                     Assert.Equal("2", IniValue("MaxChannel"))
                     Assert.Equal("32000", IniValue("UpperLimit_InFile"))
                 End Sub)
-            Ui.OnDialog(Of frmSetting)(
-                Sub(dlg)
-                    dlg.txtRecordMax.Text = ""
-                    dlg.cmdOk.PerformClick()
-                End Sub)
-            Ui.Run(
-                Sub()
-                    f.ToolStripMenuItem4.PerformClick()
-                    Assert.Equal(1UI, g_RecordMax)
-                End Sub)
+            Settings(Sub(dlg) dlg.txtRecordMax.Text = "")
+            Ui.Run(Sub() Assert.Equal(1UI, g_RecordMax))
         Finally
             Settings(3, "1", "3", "32000")
         End Try
