@@ -33,8 +33,33 @@ Public Class MeasureTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' Runs p_checks while channel p_ch goes on sending p_reading every 0.1 sec, as a
+    ''' transmitter does: its panel keeps the reading instead of the drop that follows the missed
+    ''' ticks.
+    ''' </summary>
+    Friend Shared Sub WhileReporting(p_ch As Integer, p_reading As Integer, p_checks As Action)
+        Using done As New ManualResetEvent(False)
+            Dim transmitter As New Thread(
+                Sub()
+                    Do
+                        TestProgram.Dev3.Send(DeviceStandIn.Frame(p_ch, p_reading))
+                    Loop Until done.WaitOne(100)
+                End Sub)
+            transmitter.Start()
+            Try
+                p_checks()
+            Finally
+                done.Set()
+                transmitter.Join()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Presses 測定停止 and waits until a tick that was still saving has added its row.</summary>
     Private Sub StopMeasuring()
         Ui.Run(Sub() f.cmdClose.PerformClick())
+        Assert.True(Ui.WaitFor(Function() Not TestProgram.TickRunning()))
     End Sub
 
     <Fact>
@@ -44,19 +69,23 @@ Public Class MeasureTests
         Try
             SendChannel2Frames()
             TestProgram.Dev3.Send("BAD FRAME" & vbCrLf)
-            ' Channel 2 shows its last reading with one decimal, and the lowest and highest.
-            Assert.True(Ui.WaitFor(Function() f.objDispPanel(1).lblVal.Text = "1206.0"))
             Assert.True(Ui.WaitFor(Function() Val(f.txtDataCount.Text) >= 3))
             Assert.True(Ui.WaitFor(Function() f.txtMonitor.Text.Contains("■先頭が:でない->BAD FRAME")))
-            Ui.Run(
+            ' Channel 2, still sending its last reading, shows it with one decimal, and the lowest
+            ' and highest.
+            WhileReporting(2, 1206,
                 Sub()
-                    Assert.Equal("1201.0", f.objDispPanel(1).lblMin.Text)
-                    Assert.Equal("1206.0", f.objDispPanel(1).lblMax.Text)
-                    Assert.Equal("measure", f.txtFileName.Text)
-                    ' Channel 1 got nothing: its panel shows the drop.
-                    Assert.Equal("----", f.objDispPanel(0).lblVal.Text)
-                    Assert.Equal(g_col_DropBkCol.ToArgb, f.objDispPanel(0).lblVal.BackColor.ToArgb)
-                    Assert.True(f.SerialPort1.IsOpen)
+                    Assert.True(Ui.WaitFor(Function() f.objDispPanel(1).lblVal.Text = "1206.0"))
+                    Ui.Run(
+                        Sub()
+                            Assert.Equal("1201.0", f.objDispPanel(1).lblMin.Text)
+                            Assert.Equal("1206.0", f.objDispPanel(1).lblMax.Text)
+                            Assert.Equal("measure", f.txtFileName.Text)
+                            ' Channel 1 got nothing: its panel shows the drop.
+                            Assert.Equal("----", f.objDispPanel(0).lblVal.Text)
+                            Assert.Equal(g_col_DropBkCol.ToArgb, f.objDispPanel(0).lblVal.BackColor.ToArgb)
+                            Assert.True(f.SerialPort1.IsOpen)
+                        End Sub)
                 End Sub)
         Finally
             StopMeasuring()
@@ -124,8 +153,12 @@ Public Class MeasureTests
             Assert.True(Ui.WaitFor(Function() f.txtMonitor.Text.Contains("3A 30 33 30 30 30 30 33 30 30 30 30 30 34 33 32  "":030000300000432""")))
             Ui.Run(Sub() f.LogSave.PerformClick())
             Assert.Contains("3A 30 33 30 30 30 30 33", File.ReadAllText(strLog, Text.Encoding.GetEncoding(932)))
-            Ui.Run(Sub() f.Button5.PerformClick())
-            Assert.Equal("", Ui.Run(Function() f.txtMonitor.Text))
+            ' Checked in the same step: the next tick's line waits for the UI thread.
+            Ui.Run(
+                Sub()
+                    f.Button5.PerformClick()
+                    Assert.Equal("", f.txtMonitor.Text)
+                End Sub)
 
             ' With the monitor off, each ■ message goes to the log file instead.
             Ui.Run(Sub() f.chkDebug.Checked = False)

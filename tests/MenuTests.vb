@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports System.Threading
 
 ''' <summary>
 ''' J7 sampling, J10 settings, J12 the save file name, J13 clearing min/max and J15 exit, each
@@ -34,15 +33,18 @@ Public Class MenuTests
                 Assert.True(f.btnManuSmp.Enabled)
             End Sub)
         Try
-            ' A sampling tick brings new data to take.
-            Thread.Sleep(400)
-            Ui.Run(
-                Sub()
-                    Dim before = g_cnt_total_record
+            ' The start brings new data to take. The two clicks go in one step taken while no
+            ' sampling tick is inside MyClock: a tick that starts then waits for this step at its
+            ' first Invoke, so it brings no new data between them.
+            Dim before = Ui.Run(Function() g_cnt_total_record)
+            Assert.True(Ui.WaitFor(
+                Function()
+                    If TestProgram.TickRunning() Then Return False
                     f.btnManuSmp.PerformClick()
                     f.btnManuSmp.PerformClick()
-                    Assert.Equal(before + 1UL, g_cnt_total_record)
-                End Sub)
+                    Return True
+                End Function))
+            Ui.Run(Sub() Assert.Equal(before + 1UL, g_cnt_total_record))
         Finally
             Ui.Run(
                 Sub()
@@ -125,11 +127,11 @@ Public Class MenuTests
                     f.chkFileSave.Checked = True
                     f.cmdOpen.PerformClick()
                 End Sub)
-            Thread.Sleep(300)
-            Ui.Run(Sub() f.cmdClose.PerformClick())
+            ' The run's first tick writes the file.
             Dim strStart = Ui.Run(Function() CDate(f.lblStartTime.Tag).ToString("yyyyMMdd-HHmmss"))
-            Assert.True(File.Exists(Path.Combine(TestProgram.WorkDir, $"picked-{strStart}-1", $"picked-{strStart}-1.CSV")))
+            Assert.True(Ui.WaitFor(Function() File.Exists(Path.Combine(TestProgram.WorkDir, $"picked-{strStart}-1", $"picked-{strStart}-1.CSV"))))
         Finally
+            Ui.Run(Sub() f.cmdClose.PerformClick())
             Ui.Run(Sub() g_strSaveDirPath = strOld)
         End Try
     End Sub

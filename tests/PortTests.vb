@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Threading
 
 ''' <summary>J11 compare output on COM4/DEV4 and J14 reading the device through the stand-in.</summary>
 Public Class PortTests
@@ -42,15 +41,14 @@ Public Class PortTests
                     Assert.True(f.SerialPort2.IsOpen)
                 End Sub)
             TestProgram.Dev4.Clear()
-            For n = 1 To 5
-                TestProgram.Dev3.Send(DeviceStandIn.Frame(2, 1234))
-                Thread.Sleep(100)
-            Next
-            ' Channel 2 shows 1234.0, over its upper limit: its panel takes the upper-limit colour
+            ' Channel 2 sends 1234.0, over its upper limit: its panel takes the upper-limit colour
             ' and the reply to the first frame already says HI.
-            Dim reply = TestProgram.Dev4.ReadLine()
-            Assert.StartsWith(":01A0820004000CFF01302B303031322E3334313030303232313030", reply)
-            Assert.True(Ui.WaitFor(Function() f.objDispPanel(1).lblVal.BackColor = g_col_UpperLimitBkCol))
+            MeasureTests.WhileReporting(2, 1234,
+                Sub()
+                    Dim reply = TestProgram.Dev4.ReadLine()
+                    Assert.StartsWith(":01A0820004000CFF01302B303031322E3334313030303232313030", reply)
+                    Assert.True(Ui.WaitFor(Function() f.objDispPanel(1).lblVal.BackColor = g_col_UpperLimitBkCol))
+                End Sub)
             TestProgram.Dev4.Send("FROM OUT" & vbCrLf)
             Assert.True(Ui.WaitFor(Function() f.txtMonitor.Text.Contains("<2>FROM OUT")))
         Finally

@@ -1,5 +1,6 @@
 Imports System.Collections.Concurrent
 Imports System.IO
+Imports System.Reflection
 Imports System.Threading
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -51,6 +52,17 @@ Friend Module TestProgram
     Public Sub ShowMain()
         Ui.Run(Sub() Global.ValsaRen.My.MyProject.Forms.Form1.Show())
     End Sub
+
+    ''' <summary>
+    ''' True while a sampling tick is inside MyClock: the static guard against overlapping ticks,
+    ''' compiled as a field of Form1, is set over the whole body, the save included. Once 測定停止
+    ''' has returned, a tick that is not inside by then saves nothing, so when this turns False the
+    ''' run's last row is in its file, and it stays so.
+    ''' </summary>
+    Public Function TickRunning() As Boolean
+        Dim guard = GetType(Form1).GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Single(Function(fld) fld.Name.EndsWith("$intDispMsecPrev"))
+        Return CInt(guard.GetValue(g_frmForm1)) <> 0
+    End Function
 
     ''' <summary>Makes COMn with DEVn in the working directory; returns socat's process.</summary>
     Public Function PortPair(p_no As Integer) As Process

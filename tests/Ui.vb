@@ -15,21 +15,31 @@ Friend Module Ui
     Private Sub StartThread()
         If s_invoker IsNot Nothing Then Return
         Dim ready As New ManualResetEvent(False)
+        Dim startFailure As Exception = Nothing
         Dim uiThread As New Thread(
             Sub()
-                s_invoker = New Control
-                s_invoker.CreateControl()
-                Dim h = s_invoker.Handle
-                Dim tmr As New Windows.Forms.Timer With {.Interval = 50}
-                AddHandler tmr.Tick, AddressOf AnswerDialogs
-                tmr.Start()
-                ready.Set()
+                Try
+                    Dim invoker As New Control
+                    invoker.CreateControl()
+                    Dim h = invoker.Handle
+                    Dim tmr As New Windows.Forms.Timer With {.Interval = 50}
+                    AddHandler tmr.Tick, AddressOf AnswerDialogs
+                    tmr.Start()
+                    s_invoker = invoker
+                Catch ex As Exception
+                    ' A thread that dies here would leave every test waiting for it.
+                    startFailure = ex
+                    Return
+                Finally
+                    ready.Set()
+                End Try
                 Application.Run()
             End Sub)
         uiThread.SetApartmentState(ApartmentState.STA)
         uiThread.IsBackground = True
         uiThread.Start()
         ready.WaitOne()
+        If startFailure IsNot Nothing Then Throw New Exception("UI thread", startFailure)
     End Sub
 
     ''' <summary>
