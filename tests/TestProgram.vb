@@ -35,6 +35,9 @@ Friend Module TestProgram
     Public Sub Start()
         If s_started Then Return
         s_started = True
+        ' An earlier test process of the same id left its files and the links of its ports here,
+        ' which would pass for the new ones.
+        If Directory.Exists(WorkDir) Then Directory.Delete(WorkDir, True)
         Directory.CreateDirectory(WorkDir)
         Environment.CurrentDirectory = WorkDir
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() StopChildren()
