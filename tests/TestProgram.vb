@@ -63,9 +63,10 @@ Friend Module TestProgram
     ''' run's last row is in its file, and it stays so.
     ''' </summary>
     Public Function TickRunning() As Boolean
-        Dim guard = GetType(Form1).GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Single(Function(fld) fld.Name.EndsWith("$intDispMsecPrev"))
-        Return CInt(guard.GetValue(g_frmForm1)) <> 0
+        Return CInt(s_tickGuard.GetValue(g_frmForm1)) <> 0
     End Function
+
+    Private ReadOnly s_tickGuard As FieldInfo = GetType(Form1).GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Single(Function(fld) fld.Name.EndsWith("$intDispMsecPrev"))
 
     ''' <summary>Makes COMn with DEVn in the working directory; returns socat's process.</summary>
     Public Function PortPair(p_no As Integer) As Process
