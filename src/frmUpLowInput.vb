@@ -136,10 +136,11 @@ Public Class frmUpLowInput
 			' together.
 			g_chkUpperLimit(i + 1) = IIf(li.SubItems(0).Text.IndexOf(C_VLD_STRING) >= 0, 1, 0)
 			g_chkLowerLimit(i + 1) = g_chkUpperLimit(i + 1)
-			' CSng parses with the current culture, so each cell must hold a number in that form.
-			g_sglUpperLimit(i + 1) = CSng(li.SubItems(2).Text)
-			g_sglLowerLimit(i + 1) = CSng(li.SubItems(3).Text)
-			g_sglHysteresis(i + 1) = CSng(li.SubItems(4).Text)
+			' Val reads the leading number, as the unit and limit table does, so an empty or
+			' non-numeric cell gives 0.
+			g_sglUpperLimit(i + 1) = Val(li.SubItems(2).Text)
+			g_sglLowerLimit(i + 1) = Val(li.SubItems(3).Text)
+			g_sglHysteresis(i + 1) = Val(li.SubItems(4).Text)
 			g_chkValidRsOut(i + 1) = IIf(li.SubItems(5).Text.IndexOf(C_VLD_RSOUT) >= 0, 1, 0)
 		Next
 

@@ -15,7 +15,8 @@ Public Class PortTests
             Sub(dlg)
                 dlg.ListView1.Items(1).Selected = True
                 dlg.txtUpperLimit.Text = "50"
-                dlg.txtLowerLimit.Text = "10"
+                ' A box left empty counts as 0.
+                dlg.txtLowerLimit.Text = ""
                 dlg.txtHystelisis.Text = "5"
                 dlg.chkLimit.Checked = True
                 dlg.chkRsOutput.Checked = True
@@ -31,6 +32,7 @@ Public Class PortTests
                     f.上限下限設定ToolStripMenuItem.PerformClick()
                     Assert.Equal(1, g_chkValidRsOut(2))
                     Assert.Equal(50.0F, g_sglUpperLimit(2))
+                    Assert.Equal(0.0F, g_sglLowerLimit(2))
                     Assert.Equal(5.0F, g_sglHysteresis(2))
                     Assert.Equal(1, g_selMonoStickSendTiming)
                     PanelTests.PlainScaling()
