@@ -21,7 +21,7 @@ Module modZigBee
     Dim o_tmp2 As Byte = 0
     Select Case VarType(bytObj)
       Case VariantType.String
-        o_tmp2 = Asc(bytObj)
+        o_tmp2 = Asc(bytObj) And 255
       Case VariantType.Byte
         o_tmp2 = bytObj
       Case VariantType.Integer
@@ -75,10 +75,13 @@ Module modZigBee
 
       strBCC = "0" & Hex(bytSendBCC And 255)
       strBCC = Right(strBCC, 2)
-      bytSendBuf(bytSendSize) = Asc(Left(strBCC, 1))
-      bytSendSize += 1
-      bytSendBuf(bytSendSize) = Asc(Mid(strBCC, 2, 1))
-      bytSendSize += 1
+      ' Like the data below, the digits are appended only while the buffer has room for both.
+      If bytSendSize < UBound(bytSendBuf) Then
+        bytSendBuf(bytSendSize) = Asc(Left(strBCC, 1))
+        bytSendSize += 1
+        bytSendBuf(bytSendSize) = Asc(Mid(strBCC, 2, 1))
+        bytSendSize += 1
+      End If
     Else
       ' The sum uses the binary value, but the byte goes out as two ASCII hex digits. Example:
       ' 0x3A is sent as 0x33 0x41.

@@ -189,6 +189,12 @@ Public Class RuleTests
     Public Sub OutputFrameSendsEachByteAsHexThenItsChecksum()
         WithOutputPort(
             Sub()
+                ' A frame that fills the buffer leaves no room for its checksum.
+                Serial_send_byte_with_BCC(-1)
+                For n = 1 To 64
+                    Serial_send_byte_with_BCC(n)
+                Next
+                Serial_send_byte_with_BCC(-2)
                 Serial_send_byte_with_BCC(-1)
                 Serial_send_byte(":")
                 ' An Integer keeps its low byte, a Byte and a String's first character go as they are.
@@ -269,7 +275,7 @@ Public Class RuleTests
     Public Sub DumpAndShiftJisTextJoinTwoByteCharactersAcrossBuffers()
         Dim ascii = Text.Encoding.ASCII.GetBytes("0123456789ABCDEF" & vbLf)
         Assert.Equal(String.Join(" ", ascii.Take(16).Select(Function(b) b.ToString("X2"))) & "  ""0123456789ABCDEF""" & vbCrLf &
-                     " 0A  " & Space(45) & """.""" & vbCrLf, dump_str(ascii, 17))
+                     "0A  " & Space(45) & """.""" & vbCrLf, dump_str(ascii, 17))
         Assert.Equal("82 A0 41  " & Space(39) & """あA""" & vbCrLf, dump_str({&H82, &HA0, &H41}, 3))
         ' A lead byte that ends one buffer is joined with the first byte of the next.
         Assert.Equal("41 82  " & Space(42) & """A""" & vbCrLf, dump_str({&H41, &H82}, 2))
