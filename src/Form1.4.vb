@@ -250,10 +250,9 @@ EndSub:
             ' Static guard against overlapping ticks: the threading timer can start a new callback
             ' on another thread while the previous one is still running, so a busy tick makes the
             ' new one return at once. Every exit after it is set clears it again.
-            If intDispMsecPrev Then
+            If System.Threading.Interlocked.Exchange(intDispMsecPrev, 1) Then
                 Exit Sub
             End If
-            intDispMsecPrev = 1
 
             If l_flgRunning Then
                 If g_cnt_timer > 0 Then
@@ -272,7 +271,7 @@ EndSub:
                     ' Drift is measured against the start of the run. For example, at 1000 ms,
                     ' count 3 and 3120 ms elapsed, the drift is 120, so the next tick is moved to
                     ' 880 ms with the period kept at 1000.
-                    Dim lngMsecDiff As Long = g_objStopWatch.ElapsedMilliseconds - (g_cnt_timer * g_samp_m_sec)
+                    Dim lngMsecDiff As Long = g_objStopWatch.ElapsedMilliseconds - (g_cnt_total_record * g_samp_m_sec)
 
                     If lngMsecDiff > 0 Then
                         '現在の時刻が過去とみなすのでTimerを変更
@@ -336,10 +335,11 @@ EndSub:
             If g_cnt_timer >= 0 Then
                 Dim monoIndex As Integer
 
+                ' The label's colour, like the text box above, is changed on the UI thread.
                 If lblSamplingDisp.BackColor = SystemColors.Control Then
-                    lblSamplingDisp.BackColor = Color.LightGreen
+                    lblSamplingDisp.Invoke(New MethodInvoker(Sub() lblSamplingDisp.BackColor = Color.LightGreen))
                 Else
-                    lblSamplingDisp.BackColor = SystemColors.Control
+                    lblSamplingDisp.Invoke(New MethodInvoker(Sub() lblSamplingDisp.BackColor = SystemColors.Control))
                 End If
 
                 For monoIndex = 0 To g_maxChannel - 1
@@ -487,7 +487,7 @@ EndSub:
             If IsNothing(tmp.Tag) Then
                 tmp.Text = p_name
                 tmp.Tag = p_name
-                tmp.Visible = True
+                tmp.Visible = p_visible
                 Return 0
             End If
         End If

@@ -19,6 +19,12 @@ Partial Public Class Form1
             Dim l_ch As Integer
             Dim l_dataInfo As Integer
 
+            ' The sampling tick calls this on a pool thread; the panel's controls are read and
+            ' coloured on the UI thread that owns them.
+            If lblVal.InvokeRequired Then
+                lblVal.Invoke(New Action(Of Boolean, CallType)(AddressOf DispPanelDatas), p_dropCheck, p_CallType)
+                Exit Sub
+            End If
             l_dataInfo = 0
 
             ' Runs before the update check, so on a tick with no new data the last value is added

@@ -64,7 +64,14 @@ Public Class MeasureTests
 
     <Fact>
     Public Sub MeasureShowsFramesOnTheirPanelAndCountsRecords()
-        Ui.Run(Sub() f.txtFileName.Text = "measure")
+        Ui.Run(
+            Sub()
+                f.txtFileName.Text = "measure"
+                f.txtMonitor.Clear()
+            End Sub)
+        ' A control changed off its own thread throws, as on Windows under a debugger: the
+        ' sampling tick runs on a pool thread and must leave the panels to the UI thread.
+        Control.CheckForIllegalCrossThreadCalls = True
         StartMeasuring(False)
         Try
             SendChannel2Frames()
@@ -85,10 +92,14 @@ Public Class MeasureTests
                             Assert.Equal("----", f.objDispPanel(0).lblVal.Text)
                             Assert.Equal(g_col_DropBkCol.ToArgb, f.objDispPanel(0).lblVal.BackColor.ToArgb)
                             Assert.True(f.SerialPort1.IsOpen)
+                            ' Every tick took its record: no count is logged twice.
+                            Dim counts = Text.RegularExpressions.Regex.Matches(f.txtMonitor.Text, "カウント(\d+) ").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value).ToArray()
+                            Assert.Equal(counts.Distinct(), counts)
                         End Sub)
                 End Sub)
         Finally
             StopMeasuring()
+            Control.CheckForIllegalCrossThreadCalls = False
         End Try
         Ui.Run(
             Sub()
