@@ -54,7 +54,8 @@ Public Class frmSetting
         chkTempDisp.Checked = IIf(g_chk_TempDisp <> 0, 1, 0)
 
         If chkValidChanDisp.Checked Then
-            chkZoomPanelCh4.Enabled = True
+            ' Locked with the valid-channel option while monitoring or running.
+            chkZoomPanelCh4.Enabled = chkValidChanDisp.Enabled
         Else
             chkZoomPanelCh4.Enabled = False
         End If

@@ -52,7 +52,7 @@ Module modSerial2
                 objSerial = p_objSerial
 
 
-                modSerial_comOpened = 0
+                modSerial2_comOpened = 0
                 ' Closing runs on its own thread. This caller checks IsOpen every 100 ms, up to 11
                 ' times (about 1.1 s), and keeps -1 if the port is still open.
                 modSerial2Close = -1
@@ -73,7 +73,7 @@ Module modSerial2
     End Function
     Private Sub Serial2Close_Proc()
         If objSerial.IsOpen Then ''シリアルポートが開いている場合。
-            If modSerial_comOpened = 0 Then
+            If modSerial2_comOpened = 0 Then
                 Try
                     objSerial.Close()
                 Catch ex As Exception
