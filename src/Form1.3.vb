@@ -133,7 +133,7 @@ Partial Public Class Form1
             Try
                 ' Sized to what is buffered at this moment. A line can span several events, so its
                 ' text builds up in l_recvString between them.
-                byteBuf = New Byte((SerialPort1.BytesToRead - 1) - 0 + 1) {}
+                byteBuf = New Byte(SerialPort1.BytesToRead - 1) {}
 
                 For ii = 0 To byteBuf.Length - 1
                     ' Only bytes up to the ending byte are read; anything after it stays in the

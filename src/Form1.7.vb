@@ -250,8 +250,7 @@ err:
         ' Debug output is dropped while the debug checkbox is hidden.
         If chkDebug.Visible = False Then Exit Sub
         Dim p_Now As DateTime = DateAndTime.Now
-        ' "hh" is a 12-hour clock, so morning and afternoon stamps look the same.
-        str = "[" + Format(p_Now, "hh:mm:ss") + "." + Format(p_Now.Millisecond, "000") + "]" + " "
+        str = "[" + Format(p_Now, "HH:mm:ss") + "." + Format(p_Now.Millisecond, "000") + "]" + " "
         ' Serial events can run off the UI thread, and the text box may only be changed on the
         ' thread that created it.
         If txtMonitor.InvokeRequired Then
@@ -265,7 +264,7 @@ err:
 
     End Sub
     Private Sub SetText_txtDebug(text As String)
-        Dim l As Integer = txtMonitor.ToString.Length + text.Length
+        Dim l As Integer = txtMonitor.TextLength + text.Length
         ' A line that would reach MaxLength is dropped whole, never cut short.
         If l < txtMonitor.MaxLength Then
             txtMonitor.AppendText(text)

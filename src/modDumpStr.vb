@@ -35,8 +35,8 @@ Module modDumpStr
             ' Padding first and then taking the last two characters gives a fixed width, so 0xA
             ' becomes "0A".
             wHex = "00" & Hex(p_Bytes(i))
-            If dump_str = "" Then
-                dump_str = wHex.Substring(wHex.Length - 2, 2)
+            If (i Mod 16) = 0 Then
+                dump_str = dump_str + wHex.Substring(wHex.Length - 2, 2)
             Else
                 dump_str = dump_str + " " + wHex.Substring(wHex.Length - 2, 2)
             End If
