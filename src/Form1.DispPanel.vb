@@ -151,7 +151,7 @@ Partial Public Class Form1
             ' When the monitor flag is 0 the panel is not redrawn here, and the stored values wait
             ' for a later display call.
             If _form1.l_flgMonitor <> 0 Then
-                DispPanelDatas(False, CallType.Method)
+                DispPanelDatas(False, CALL_TYPE.C_CALL_RECV)
             End If
             If (g_chk_CompareEach And 1) <> 0 Then
             End If

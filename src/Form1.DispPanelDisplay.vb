@@ -9,7 +9,7 @@ Partial Public Class Form1
 
     Partial Public Class DispPanel
 
-        Public Sub DispPanelDatas(ByVal p_dropCheck As Boolean, ByVal p_CallType As CallType)
+        Public Sub DispPanelDatas(ByVal p_dropCheck As Boolean, ByVal p_CallType As CALL_TYPE)
 
             Dim l_sglRcvVal As Single
             Dim l_DispVal As Single
@@ -22,7 +22,7 @@ Partial Public Class Form1
             ' The sampling tick calls this on a pool thread; the panel's controls are read and
             ' coloured on the UI thread that owns them.
             If lblVal.InvokeRequired Then
-                lblVal.Invoke(New Action(Of Boolean, CallType)(AddressOf DispPanelDatas), p_dropCheck, p_CallType)
+                lblVal.Invoke(New Action(Of Boolean, CALL_TYPE)(AddressOf DispPanelDatas), p_dropCheck, p_CallType)
                 Exit Sub
             End If
             l_dataInfo = 0

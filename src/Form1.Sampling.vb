@@ -343,7 +343,7 @@ EndSub:
                 End If
 
                 For monoIndex = 0 To g_maxChannel - 1
-                    objDispPanel(monoIndex).DispPanelDatas(True, CallType.Get)
+                    objDispPanel(monoIndex).DispPanelDatas(True, CALL_TYPE.C_CALL_DISP)
 
                     If g_chk_CompareEach And g_selMonoStickSendTiming = MONO_STICK_SEND_TIMING.TargetMono Then
                         ' These flag arrays are indexed from 1, so channel monoIndex uses

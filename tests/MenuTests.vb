@@ -145,7 +145,7 @@ Public Class MenuTests
                 panel.SetFormDefaultText(7)
                 For Each strVal In {"9", "10", "2"}
                     panel.SetPanelDatas(strVal, "", "80", "3.0", "", Form1.CALL_TYPE.C_CALL_RECV, "")
-                    panel.DispPanelDatas(True, CallType.Get)
+                    panel.DispPanelDatas(True, Form1.CALL_TYPE.C_CALL_DISP)
                 Next
                 ' Min and max are kept as text but compared as numbers.
                 Assert.Equal("10", panel.lblMax.Text)
@@ -154,7 +154,7 @@ Public Class MenuTests
                 Assert.Equal(f.lblMaxCh01.Text, panel.lblMax.Text)
                 Assert.Equal(f.lblMinCh01.Text, panel.lblMin.Text)
                 panel.SetPanelDatas("3", "", "80", "3.0", "", Form1.CALL_TYPE.C_CALL_RECV, "")
-                panel.DispPanelDatas(True, CallType.Get)
+                panel.DispPanelDatas(True, Form1.CALL_TYPE.C_CALL_DISP)
                 Assert.Equal("3", panel.lblMax.Text)
                 Assert.Equal("3", panel.lblMin.Text)
             End Sub)

@@ -31,12 +31,12 @@ Public Class PanelTests
                     ' Channel 1's frames, each followed by a sampling tick.
                     For Each intReading In {1000, 2000, 3000, 7000}
                         f.RecvAnalize_KDM_ZB(DeviceStandIn.Frame(1, intReading))
-                        panel.DispPanelDatas(True, CallType.Get)
+                        panel.DispPanelDatas(True, Form1.CALL_TYPE.C_CALL_DISP)
                     Next
                     Assert.Equal("5000", panel.lblVal.Text)
                     f.chkDispType.Checked = False
                     f.RecvAnalize_KDM_ZB(DeviceStandIn.Frame(1, 7000))
-                    panel.DispPanelDatas(True, CallType.Get)
+                    panel.DispPanelDatas(True, Form1.CALL_TYPE.C_CALL_DISP)
                     Assert.Equal("7000", panel.lblVal.Text)
                 Finally
                     f.chkDispType.Checked = False

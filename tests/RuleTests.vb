@@ -28,9 +28,9 @@ Public Class RuleTests
                     Assert.Contains("■データ長不足->" & strFrame.Substring(0, 59), f.txtMonitor.Text)
                     Assert.Contains("■SUM不一致(0x", f.txtMonitor.Text)
                     ' The bad sum marks the next sample of a channel without data as another error, once.
-                    f.objDispPanel(2).DispPanelDatas(True, CallType.Get)
+                    f.objDispPanel(2).DispPanelDatas(True, Form1.CALL_TYPE.C_CALL_DISP)
                     Assert.Equal(g_Err_Other, f.objDispPanel(2).m_DataInfo(1))
-                    f.objDispPanel(2).DispPanelDatas(True, CallType.Get)
+                    f.objDispPanel(2).DispPanelDatas(True, Form1.CALL_TYPE.C_CALL_DISP)
                     Assert.Equal(g_Err_DataDrop, f.objDispPanel(2).m_DataInfo(1))
 
                     ' An unknown channel ID is ignored without a message.
@@ -61,13 +61,13 @@ Public Class RuleTests
                         g_chk_HoldDropVal = intHold
                         panel.SetFormDefaultText(7)
                         panel.SetPanelDatas("12", "", "80", "0", "", Form1.CALL_TYPE.C_CALL_RECV, "")
-                        panel.DispPanelDatas(True, CallType.Get)
-                        panel.DispPanelDatas(True, CallType.Get)
-                        panel.DispPanelDatas(True, CallType.Get)
+                        panel.DispPanelDatas(True, Form1.CALL_TYPE.C_CALL_DISP)
+                        panel.DispPanelDatas(True, Form1.CALL_TYPE.C_CALL_DISP)
+                        panel.DispPanelDatas(True, Form1.CALL_TYPE.C_CALL_DISP)
                         Assert.Equal("12", panel.lblVal.Text)
                         Assert.NotEqual(g_col_DropBkCol.ToArgb, panel.lblVal.BackColor.ToArgb)
                         Assert.Equal(g_Err_DataDrop, panel.m_DataInfo(1))
-                        panel.DispPanelDatas(True, CallType.Get)
+                        panel.DispPanelDatas(True, Form1.CALL_TYPE.C_CALL_DISP)
                         Assert.Equal(If(intHold = 0, "----", "12"), panel.lblVal.Text)
                         Assert.Equal(g_col_DropBkCol.ToArgb, panel.lblVal.BackColor.ToArgb)
                     Next
@@ -103,7 +103,7 @@ Public Class RuleTests
                                    ("30", "10", "0", neutral, False, True, g_Err_RFLevelLow),
                                    ("60", "10", "2.0", g_col_UpperLimitBkCol.ToArgb, True, True, Math.Max(g_Err_UpperLimit, Math.Max(g_Err_BatteryLow, g_Err_RFLevelLow)))}
                         panel.SetPanelDatas(c.Item1, "", c.Item2, c.Item3, "", Form1.CALL_TYPE.C_CALL_RECV, "")
-                        panel.DispPanelDatas(True, CallType.Get)
+                        panel.DispPanelDatas(True, Form1.CALL_TYPE.C_CALL_DISP)
                         Assert.Equal(c.Item4, panel.lblVal.BackColor.ToArgb)
                         Assert.Equal(c.Item5, panel.pnlBatt.BackColor = g_col_BattBkCol)
                         Assert.Equal(c.Item6, panel.pnlRf.BackColor = g_col_RFBkCol)
@@ -115,7 +115,7 @@ Public Class RuleTests
                     Assert.Equal("2.0V", panel.lblBattery.Text)
                     panel.SetPanelDatas("60", "", "80", "0", "", Form1.CALL_TYPE.C_CALL_RECV, "")
                     g_chkUpperLimit(1) = 0
-                    panel.DispPanelDatas(True, CallType.Get)
+                    panel.DispPanelDatas(True, Form1.CALL_TYPE.C_CALL_DISP)
                     Assert.Equal(neutral, panel.lblVal.BackColor.ToArgb)
                     Assert.Equal(0, panel.m_DataInfo(1))
                     Assert.Equal("----", panel.lblBattery.Text)
