@@ -136,7 +136,7 @@ Partial Public Class Form1
                                 Case 2
                                     ' For option 2 the three data pairs are replaced, not echoed.
                                     ' They become ASCII "1" or "0" for HI, for LO, and for
-                                    ' m_old_CompOut = 0, in that order.
+                                    ' m_old_CompOut = C_OUT_GO, in that order.
                                     Select Case k
                                         Case 0
 
@@ -158,7 +158,7 @@ Partial Public Class Form1
 
                                             Serial_send_byte_with_BCC(a)
                                         Case 2
-                                            If objDispPanel(sel_chan).m_old_CompOut = 0 Then
+                                            If objDispPanel(sel_chan).m_old_CompOut = COMP_OUT.C_OUT_GO Then
                                                 a = &H31 'To"1")
                                             Else
                                                 a = &H30 'to"0"
@@ -239,7 +239,7 @@ err:
             For i As Int32 = 0 To (objDispPanel.Count - 1)
                 ' Panels above g_maxChannel are not refreshed after the dialog is closed with OK.
                 If i > g_maxChannel - 1 Then Exit For
-                objDispPanel(i).SetFormDefaultText(1)
+                objDispPanel(i).SetFormDefaultText(DispPanel.C_VAL_BIT)
             Next
         End If
 

@@ -292,7 +292,7 @@ Partial Public Class Form1
         ''' </summary>
         Public Sub SetFormDefaultText(ByVal p_mode As Integer)
 
-            If (p_mode And 1) <> 0 Then
+            If (p_mode And C_VAL_BIT) <> 0 Then
                 If Not g_AutoTaniChecked(no_chan + 1) Then
                     m_TaniLabel = g_strMenuTani(no_chan + 1)
                 Else
@@ -304,7 +304,7 @@ Partial Public Class Form1
                 lblVal.BackColor = _form1.lblValCh01.BackColor
             End If
 
-            If (p_mode And 2) <> 0 Then
+            If (p_mode And C_MIN_MAX_BIT) <> 0 Then
                 m_MaxVal = Nothing
                 m_MinVal = Nothing
                 lblMin.Text = _form1.lblMinCh01.Text
@@ -313,7 +313,7 @@ Partial Public Class Form1
                 pnlMax.BackColor = System.Drawing.Color.White
             End If
 
-            If (p_mode And 4) <> 0 Then
+            If (p_mode And C_RF_BATT_BIT) <> 0 Then
                 lblRFlevel.Text = _form1.lblRfLevelCh01.Text
                 lblBattery.Text = _form1.lblBattCh01.Text
                 lblVal.BackColor = _form1.lblValCh01.BackColor

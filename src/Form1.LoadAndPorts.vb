@@ -42,7 +42,7 @@ Partial Public Class Form1
         End If
 
         ' The INI path depends on the working directory, not on where the program is stored.
-        g_ini_Filename = Environment.CurrentDirectory & "\" & "TORVOVAN-Monitor.INI" ' イニシャライズ(設定)ファイル
+        g_ini_Filename = Environment.CurrentDirectory & "\" & C_INI_FILE_PATH ' イニシャライズ(設定)ファイル
 
         ' Set to 1 so the first setup builds the display panels. The setup resets it to 0, so
         ' later calls skip the rebuild unless it is set again.
@@ -57,7 +57,7 @@ Partial Public Class Form1
 
         Dim rc As Integer
 
-        Call GetProfileDatas(Me, Environment.CurrentDirectory & "\" & "TORVOVAN-Monitor.INI") 'INIファイルから設定を読み込み
+        Call GetProfileDatas(Me, Environment.CurrentDirectory & "\" & C_INI_FILE_PATH) 'INIファイルから設定を読み込み
 
         rc = CommNameSearchAndMenuSet(AddressOf Menu_CommNameSet_Out)
 
@@ -179,7 +179,7 @@ Partial Public Class Form1
             For i As Integer = 0 To objDispPanel.Count - 1
                 If i > g_maxChannel - 1 Then
                 Else
-                    objDispPanel(i).SetFormDefaultText(7)
+                    objDispPanel(i).SetFormDefaultText(DispPanel.C_ALL_BITS)
                 End If
             Next
 
@@ -205,9 +205,9 @@ Partial Public Class Form1
                 l_flgMonitor = 1
 
                 Call ExecMenuControl(False)
-                ' 1025 is MF_BYPOSITION (0x400) plus MF_GRAYED (1), so the last system-menu item
-                ' is greyed out by position. DrawMenuBar repaints the menu so the change shows.
-                EnableMenuItem(g_menu, g_menuCount - 1, 1025)     '新規Colオフ
+                ' The last system-menu item is greyed out by position. DrawMenuBar repaints the
+                ' menu so the change shows.
+                EnableMenuItem(g_menu, g_menuCount - 1, MF_BYPOSITION Or MF_GRAYED)     '新規Colオフ
                 DrawMenuBar(Me.Handle)
             Else
                 'ポートオープン失敗時の処理
@@ -233,9 +233,8 @@ Partial Public Class Form1
             End If 'modSerialClose(SerialPort1)
 
             Call ExecMenuControl(True)
-            ' 1024 is MF_BYPOSITION with MF_ENABLED (0), which turns the last system-menu item
-            ' back on.
-            EnableMenuItem(g_menu, g_menuCount - 1, 1024)     '新規Colオン
+            ' This turns the last system-menu item back on.
+            EnableMenuItem(g_menu, g_menuCount - 1, MF_BYPOSITION Or MF_ENABLED)     '新規Colオン
             DrawMenuBar(Me.Handle)
 
             If SerialPort2.IsOpen Then
@@ -263,7 +262,7 @@ Partial Public Class Form1
         For i = 0 To objDispPanel.Count - 1
             If i > g_maxChannel - 1 Then
             Else
-                objDispPanel(i).SetFormDefaultText(5)
+                objDispPanel(i).SetFormDefaultText(DispPanel.C_VAL_BIT Or DispPanel.C_RF_BATT_BIT)
             End If
         Next
 
@@ -293,7 +292,7 @@ Partial Public Class Form1
         If modSerialOpen(SerialPort1, g_strComPortName, Val(l_strBaudRate), enc) = 0 Then
             ' ReDim without Preserve clears the previous run's times. It gives slots 0 to 32000,
             ' and slot 0 holds the start time.
-            ReDim l_dateTimeDatas(32000) '測定データ格納配列(Record数)
+            ReDim l_dateTimeDatas(C_MAX_DATA_NUM) '測定データ格納配列(Record数)
 
             l_dateTimeDatas(0) = Now
             l_flgRunning = 1
@@ -311,7 +310,7 @@ Partial Public Class Form1
             Me.cmdOpen.Enabled = False
             Me.cmdMonitor.Enabled = False
 
-            Call EnableMenuItem(g_menu, g_menuCount - 1, 1025)      '新規Colオフ
+            Call EnableMenuItem(g_menu, g_menuCount - 1, MF_BYPOSITION Or MF_GRAYED)      '新規Colオフ
             Call DrawMenuBar(Me.Handle)
             Call ExecMenuControl(False)
 
@@ -343,7 +342,7 @@ Partial Public Class Form1
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click
 
         If modSerialClose(SerialPort1) = 0 Then
-            Call EnableMenuItem(g_menu, g_menuCount - 1, 1024)      '新規Colオン
+            Call EnableMenuItem(g_menu, g_menuCount - 1, MF_BYPOSITION Or MF_ENABLED)      '新規Colオン
             Call DrawMenuBar(Me.Handle)
             Me.cmdOpen.Enabled = True
             Me.cmdClose.Enabled = False

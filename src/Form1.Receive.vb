@@ -263,7 +263,7 @@ Partial Public Class Form1
             Next
         End If
         ' The INI path follows the current working directory, not the executable's folder.
-        SetProfileDatas(Me, Environment.CurrentDirectory & "\TORVOVAN-Monitor.INI")
+        SetProfileDatas(Me, Environment.CurrentDirectory & "\" & C_INI_FILE_PATH)
 
     End Sub
 

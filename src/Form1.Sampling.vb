@@ -430,7 +430,7 @@ EndSub:
         Dim monoIndex As Integer
 
         For monoIndex = 0 To g_maxChannel - 1
-            objDispPanel(monoIndex).SetFormDefaultText(2)
+            objDispPanel(monoIndex).SetFormDefaultText(DispPanel.C_MIN_MAX_BIT)
         Next
 
     End Sub

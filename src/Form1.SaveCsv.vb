@@ -30,7 +30,7 @@ Partial Public Class Form1
                 Else
                     ' 0 puts every file in the first folder, 1 starts a new folder every 20000
                     ' files, and any other value is the file count per folder.
-                    l_FolderInFiles = IIf(g_FolderInFiles2man = 1, 20000, g_FolderInFiles2man)      '1:2万,それ以外:直接数値
+                    l_FolderInFiles = IIf(g_FolderInFiles2man = 1, C_MAX_FILES_IN_FOLDER, g_FolderInFiles2man)      '1:2万,それ以外:直接数値
                 End If
 
                 Dim dat_t As Date = l_dateTimeDatas(0)

@@ -84,7 +84,7 @@ Partial Public Class Form1
             End If
             ' The INI path follows the current working directory, not the executable's folder.
             ' This runs on every OK, whether or not the panels were cleared.
-            SetProfileDatas(Me, Environment.CurrentDirectory & "\TORVOVAN-Monitor.INI")
+            SetProfileDatas(Me, Environment.CurrentDirectory & "\" & C_INI_FILE_PATH)
 
             Call Form1_Setup_Menu()
 

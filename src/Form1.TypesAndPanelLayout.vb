@@ -85,11 +85,11 @@ Partial Public Class Form1
                 lblName.Text = "ch" & Format(no_chan + 1, "#0") & "=" & Format(g_chan_id_list(no_chan), "000")
                 ' An upper bound of 32000 gives 32001 entries per array. Preserve keeps the
                 ' readings already stored when the layout is rebuilt.
-                ReDim Preserve m_sglChanDatas(32000)
-                ReDim Preserve m_byteBattery(32000)     '電池電圧
-                ReDim Preserve m_byteRF(32000)          '通信信号強度
-                ReDim Preserve m_DataInfo(32000) ' データの色,上下限範囲外フラグ,性格
-                ReDim Preserve m_TempSns(32000)
+                ReDim Preserve m_sglChanDatas(C_MAX_DATA_NUM)
+                ReDim Preserve m_byteBattery(C_MAX_DATA_NUM)     '電池電圧
+                ReDim Preserve m_byteRF(C_MAX_DATA_NUM)          '通信信号強度
+                ReDim Preserve m_DataInfo(C_MAX_DATA_NUM) ' データの色,上下限範囲外フラグ,性格
+                ReDim Preserve m_TempSns(C_MAX_DATA_NUM)
             Else
                 lblName.Text = "-"
                 m_sglChanDatas = Nothing

@@ -153,7 +153,7 @@ Public Class frmSetting
         Dim dblRecordMax As Double = Val(txtRecordMax.Text)
         ' Limited to 1..32000 as the label states, e.g. empty text gives 1 and "50000" gives
         ' 32000.
-        If dblRecordMax < 1 Then dblRecordMax = 1 Else If dblRecordMax > 32000 Then dblRecordMax = 32000
+        If dblRecordMax < 1 Then dblRecordMax = 1 Else If dblRecordMax > C_MAX_DATA_NUM Then dblRecordMax = C_MAX_DATA_NUM
         g_RecordMax = dblRecordMax
         g_FolderInFiles2man = IIf(chkFolderInFiles2man.Checked, 1, 0)
         g_CompactHeader = IIf(chkCompactHeader.Checked, 1, 0)

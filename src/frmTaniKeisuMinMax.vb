@@ -37,7 +37,7 @@ Public Class frmTaniKeisuMinMax
         DataGridView1.Columns(0).ReadOnly = True
         ' The unit cell is never typed into directly; it is edited only through the cmbTani
         ' overlay. Column C_POINT likewise uses cmbDispPoint.
-        DataGridView1.Columns(1).ReadOnly = True
+        DataGridView1.Columns(C_TANI).ReadOnly = True
         DataGridView1.Columns(C_POINT).ReadOnly = True
         For intLp = 0 To C_POINT
             DataGridView1.Columns(intLp).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -399,7 +399,7 @@ Public Class frmTaniKeisuMinMax
             objVal = DataGridView1.Rows(rowIndex).Cells(colIndex).Value
             sglVal = ConvObjToSingle(objVal, "0")
             ' An empty, non-numeric or zero entry becomes 7.
-            If sglVal = 0 Then sglVal = 7 'デフォルト値7とする
+            If sglVal = 0 Then sglVal = C_VAL_BAT_LOW_DEF 'デフォルト値7とする
             DataGridView1.Rows(rowIndex).Cells(colIndex).Value = sglVal
             Exit Sub
         End If
@@ -442,10 +442,10 @@ Public Class frmTaniKeisuMinMax
         If (l_cellCol = C_COL_LO Or l_cellCol = C_COL_HI) Then
             ' スペースキー押下により無効判定
             If (DataGridView1.ReadOnly = False) Then
-                ' KeyValue 32 is Space. The column is made read-only first so the space is not
+                ' On Space the column is made read-only first so the space is not
                 ' typed into the cell; the cell then toggles between "無効" and the stored limit.
                 ' Any other key makes the column editable again.
-                If (e.KeyValue = 32) Then
+                If (e.KeyValue = Keys.Space) Then
                     DataGridView1.Columns(l_cellCol).ReadOnly = True
                     If (DataGridView1.Rows(l_cellRow).Cells(l_cellCol).Value.ToString = "無効") Then
                         If (l_cellCol = C_COL_LO) Then

@@ -106,7 +106,7 @@ Public Class frmUpLowInput
 		If MsgBoxResult.Yes = MsgBox("現在選択中の設定を、全てのチャンネルに反映しますか？", MsgBoxStyle.Information Or MsgBoxStyle.YesNo) Then
 			For i = 0 To g_maxChannel - 1
 				li = ListView1.Items(i)
-				li.SubItems(0).Text = IIf(chkLimit.Checked, C_VLD_STRING, C_IVLD_STRING)
+				li.SubItems(C_CLM_CH_VALID).Text = IIf(chkLimit.Checked, C_VLD_STRING, C_IVLD_STRING)
 				li.SubItems(2).Text = txtUpperLimit.Text
 				li.SubItems(3).Text = txtLowerLimit.Text
 				li.SubItems(4).Text = txtHystelisis.Text
@@ -134,7 +134,7 @@ Public Class frmUpLowInput
 			Dim li As ListViewItem = ListView1.Items(i)
 			' One column drives both flags, so upper and lower checking are always on or off
 			' together.
-			g_chkUpperLimit(i + 1) = IIf(li.SubItems(0).Text.IndexOf(C_VLD_STRING) >= 0, 1, 0)
+			g_chkUpperLimit(i + 1) = IIf(li.SubItems(C_CLM_CH_VALID).Text.IndexOf(C_VLD_STRING) >= 0, 1, 0)
 			g_chkLowerLimit(i + 1) = g_chkUpperLimit(i + 1)
 			' Val reads the leading number, as the unit and limit table does, so an empty or
 			' non-numeric cell gives 0.
@@ -244,7 +244,7 @@ Public Class frmUpLowInput
 				'現在選択中のアイテムを求める
 				i = ListView1.SelectedItems(0).Index
 
-				l_curListViewItem.SubItems(0).Text = IIf(chkLimit.Checked, C_VLD_STRING, C_IVLD_STRING)
+				l_curListViewItem.SubItems(C_CLM_CH_VALID).Text = IIf(chkLimit.Checked, C_VLD_STRING, C_IVLD_STRING)
 				l_curListViewItem.SubItems(2).Text = txtUpperLimit.Text
 				l_curListViewItem.SubItems(3).Text = txtLowerLimit.Text
 				l_curListViewItem.SubItems(4).Text = txtHystelisis.Text
@@ -266,9 +266,9 @@ Public Class frmUpLowInput
 		' the old text box values before they are replaced below.
 		l_nowLoading = True
 
-		GroupBox1.Text = l_curListViewItem.SubItems(1).Text & "番号設定"
+		GroupBox1.Text = l_curListViewItem.SubItems(C_CLM_CH_NAME).Text & "番号設定"
 
-		chkLimit.Checked = IIf(l_curListViewItem.SubItems(0).Text.IndexOf(C_VLD_STRING) >= 0, True, False)
+		chkLimit.Checked = IIf(l_curListViewItem.SubItems(C_CLM_CH_VALID).Text.IndexOf(C_VLD_STRING) >= 0, True, False)
 		txtUpperLimit.Text = l_curListViewItem.SubItems(2).Text
 		txtLowerLimit.Text = l_curListViewItem.SubItems(3).Text
 		txtHystelisis.Text = l_curListViewItem.SubItems(4).Text

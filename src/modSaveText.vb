@@ -30,7 +30,7 @@ Module modSaveText
       ' Pads each part to a fixed width: 4-digit year, 2-digit month, 2-digit day. Example: month
       ' 3 becomes "03".
       strFileName = VB6Strings.Right("20" & Year(dtNow), 4) + VB6Strings.Right("0" & Month(dtNow), 2) + VB6Strings.Right("0" & DateAndTime.Day(dtNow), 2)
-      strFileName = System.Environment.CurrentDirectory & "\LOG\" & strFileName & ".LOG"
+      strFileName = System.Environment.CurrentDirectory & C_LOG_DIR & "\" & strFileName & ".LOG"
 
       ' Opens in append mode, so all calls on one day share one file.
       objFileWrite = New StreamWriter(strFileName, True, System.Text.Encoding.GetEncoding("shift_jis"))
