@@ -247,16 +247,16 @@ Partial Public Class Form1
 
                 l_strBuffer = "単位,日時"
 
-                Dim g_g_chk_TempDisp As Integer
+                Dim l_lastBlock As Integer
                 If g_chk_TempDisp Then
-                    g_g_chk_TempDisp = 4
+                    l_lastBlock = 4
                 Else
-                    g_g_chk_TempDisp = 3
+                    l_lastBlock = 3
                 End If
 
                 ' This row starts with two cells, unit and date-time. A data row has the same lead,
                 ' with the time cell left empty when g_chkTimeSave is off.
-                For l_y = 0 To g_g_chk_TempDisp
+                For l_y = 0 To l_lastBlock
                     For l_x = 0 To l_cnt
                         If l_y = 0 Then
                             l_strValue = objDispPanel(l_x).GetTaniAndCommentForFile()
@@ -460,7 +460,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs) Handles COM1_OutToolStripMenuItem.Click, COM2_OutToolStripMenuItem.Click, COM3_OutToolStripMenuItem.Click, COM4_OutToolStripMenuItem.Click, COM5_OutToolStripMenuItem.Click, COM6_OutToolStripMenuItem.Click, COM7_OutToolStripMenuItem.Click, COM8_OutToolStripMenuItem.Click, COM9_OutToolStripMenuItem.Click, COM10_OutToolStripMenuItem.Click, COM11_OutToolStripMenuItem.Click, COM12_OutToolStripMenuItem.Click, COM13_OutToolStripMenuItem.Click, COM14_OutToolStripMenuItem.Click, COM15_OutToolStripMenuItem.Click, COM16_OutToolStripMenuItem.Click, COM17_OutToolStripMenuItem.Click, COM18_OutToolStripMenuItem.Click, COM19_OutToolStripMenuItem.Click, COM20_OutToolStripMenuItem.Click
+    Private Sub COMX_OutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles COM1_OutToolStripMenuItem.Click, COM2_OutToolStripMenuItem.Click, COM3_OutToolStripMenuItem.Click, COM4_OutToolStripMenuItem.Click, COM5_OutToolStripMenuItem.Click, COM6_OutToolStripMenuItem.Click, COM7_OutToolStripMenuItem.Click, COM8_OutToolStripMenuItem.Click, COM9_OutToolStripMenuItem.Click, COM10_OutToolStripMenuItem.Click, COM11_OutToolStripMenuItem.Click, COM12_OutToolStripMenuItem.Click, COM13_OutToolStripMenuItem.Click, COM14_OutToolStripMenuItem.Click, COM15_OutToolStripMenuItem.Click, COM16_OutToolStripMenuItem.Click, COM17_OutToolStripMenuItem.Click, COM18_OutToolStripMenuItem.Click, COM19_OutToolStripMenuItem.Click, COM20_OutToolStripMenuItem.Click
         ' Characters 4 and 5 of the item name give the port number, and Val stops at the
         ' underscore. "COM1_Out…" gives "1_", which becomes 1, and "COM12_Out…" gives 12.
         Dim Idx As Integer = CInt(Val(Mid(sender.name, 4, 2)))

@@ -69,7 +69,7 @@ Partial Class frmSetting
         Me.ComboLowerLimit = New System.Windows.Forms.ComboBox()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.comboUpperLimit = New System.Windows.Forms.ComboBox()
-        Me.chkChanGuid = New System.Windows.Forms.CheckBox()
+        Me.chkTimeMsecSave = New System.Windows.Forms.CheckBox()
         Me.chkTimeSave = New System.Windows.Forms.CheckBox()
         Me.chkEachCompare = New System.Windows.Forms.CheckBox()
         Me.chkMonitor = New System.Windows.Forms.CheckBox()
@@ -386,7 +386,7 @@ Partial Class frmSetting
         Me.GroupBox1.Controls.Add(Me.ComboLowerLimit)
         Me.GroupBox1.Controls.Add(Me.Label6)
         Me.GroupBox1.Controls.Add(Me.comboUpperLimit)
-        Me.GroupBox1.Controls.Add(Me.chkChanGuid)
+        Me.GroupBox1.Controls.Add(Me.chkTimeMsecSave)
         Me.GroupBox1.Controls.Add(Me.chkTimeSave)
         Me.GroupBox1.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.GroupBox1.Location = New System.Drawing.Point(462, 11)
@@ -553,16 +553,16 @@ Partial Class frmSetting
         Me.comboUpperLimit.Size = New System.Drawing.Size(60, 24)
         Me.comboUpperLimit.TabIndex = 91
         '
-        'chkChanGuid
+        'chkTimeMsecSave
         '
-        Me.chkChanGuid.AutoSize = True
-        Me.chkChanGuid.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.chkChanGuid.Location = New System.Drawing.Point(18, 18)
-        Me.chkChanGuid.Name = "chkChanGuid"
-        Me.chkChanGuid.Size = New System.Drawing.Size(128, 17)
-        Me.chkChanGuid.TabIndex = 19
-        Me.chkChanGuid.Text = "時間にmsecを追加"
-        Me.chkChanGuid.UseVisualStyleBackColor = True
+        Me.chkTimeMsecSave.AutoSize = True
+        Me.chkTimeMsecSave.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.chkTimeMsecSave.Location = New System.Drawing.Point(18, 18)
+        Me.chkTimeMsecSave.Name = "chkTimeMsecSave"
+        Me.chkTimeMsecSave.Size = New System.Drawing.Size(128, 17)
+        Me.chkTimeMsecSave.TabIndex = 19
+        Me.chkTimeMsecSave.Text = "時間にmsecを追加"
+        Me.chkTimeMsecSave.UseVisualStyleBackColor = True
         '
         'chkTimeSave
         '
@@ -683,7 +683,7 @@ Partial Class frmSetting
     Friend WithEvents ComboLowerLimit As System.Windows.Forms.ComboBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents comboUpperLimit As System.Windows.Forms.ComboBox
-    Friend WithEvents chkChanGuid As System.Windows.Forms.CheckBox
+    Friend WithEvents chkTimeMsecSave As System.Windows.Forms.CheckBox
     Friend WithEvents chkTimeSave As System.Windows.Forms.CheckBox
     Friend WithEvents chkEachCompare As System.Windows.Forms.CheckBox
     Friend WithEvents chkMonitor As System.Windows.Forms.CheckBox

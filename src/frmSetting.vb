@@ -68,7 +68,7 @@ Public Class frmSetting
 
         txtInvalidValString.Text = g_strInvalidValString
         chkTimeSave.Checked = IIf(g_chkTimeSave, True, False)
-        chkChanGuid.Checked = IIf(g_chk_TimeMsecSave <> 0, True, False)
+        chkTimeMsecSave.Checked = IIf(g_chk_TimeMsecSave <> 0, True, False)
 
         ' Only bit 0 of g_chk_ManuSamp belongs to this checkbox.
         chkManuSamp.Checked = IIf((g_chk_ManuSamp And 1), 1, 0)
@@ -137,7 +137,7 @@ Public Class frmSetting
         g_chk_ZoomPanelCh4 = l_zoom_chan
         g_chk_HoldDropVal = l_chk_HoldDropVal
         g_chk_TempDisp = l_chk_temp_disp
-        g_chk_TimeMsecSave = IIf(chkChanGuid.Checked, 1, 0)
+        g_chk_TimeMsecSave = IIf(chkTimeMsecSave.Checked, 1, 0)
         ' 65534 clears bit 0 and keeps the other bits, e.g. 3 with the box unchecked becomes 2.
         g_chk_ManuSamp = (g_chk_ManuSamp And 65534) Or (l_chk_ManuSamp)
 

@@ -56,8 +56,8 @@ Module modSerial2
                 ' Closing runs on its own thread. This caller checks IsOpen every 100 ms, up to 11
                 ' times (about 1.1 s), and keeps -1 if the port is still open.
                 modSerial2Close = -1
-                Dim mOpenThread As New Threading.Thread(AddressOf Serial2Close_Proc)
-                mOpenThread.Start()
+                Dim closeThread As New Threading.Thread(AddressOf Serial2Close_Proc)
+                closeThread.Start()
                 For i As Integer = 0 To 10
                     System.Threading.Thread.Sleep(100)
                     If p_objSerial.IsOpen = False Then
