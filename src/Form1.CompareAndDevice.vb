@@ -13,7 +13,6 @@ Partial Public Class Form1
         If IsNothing(objDispPanel(sel_chan).m_RecvData) = True Then Exit Sub
 
         Dim l_Pow As Single  '=0 (mW)
-        Dim l_PowerVal As Single '係数かける前の値
         Dim CommSW As Int32  '=0 Power (mW) , =1 PowerdBm , = 2 LT,CW
         Dim d As Int32, a As Int32, j As Int32, k As Int32
         Dim l_Chan As Int32
@@ -21,8 +20,7 @@ Partial Public Class Form1
         ' With per-channel comparison on, the limit arrays are read at sel_chan + 1; otherwise
         ' every channel shares the limits at index 0.
         l_Chan = IIf(g_chk_CompareEach, sel_chan + 1, 0)
-        l_PowerVal = Val(objDispPanel(sel_chan).m_DispVal)
-        l_Pow = l_PowerVal
+        l_Pow = Val(objDispPanel(sel_chan).m_DispVal)
 
         '上下限値との比較をおこない前回の出力値と比較しヒステリシスが適用されている場合は回路動作を行う
         If l_Pow > g_sglUpperLimit(l_Chan) Then

@@ -126,7 +126,7 @@ Partial Public Class Form1
                 Debug.Print(m_DispVal)
             End If
             m_ValidDataCnt += 1
-            m_TaniRecv = (p_Tani)
+            m_TaniRecv = p_Tani
             m_AG = p_AG
             ' The first reading sets both minimum and maximum. After that, values are compared
             ' with Val but kept as strings.

@@ -59,7 +59,7 @@ Partial Public Class Form1
                             If Not lblVal.Text = "----" Then
                                 If lblVal.InvokeRequired Then
                                     Dim d As New SetTextCallback(AddressOf SetText_lblVal)
-                                    lblVal.Invoke(d, New Object() {New String("----")})
+                                    lblVal.Invoke(d, New Object() {"----"})
                                 Else
                                     lblVal.Text = "----"
                                 End If
@@ -154,7 +154,7 @@ Partial Public Class Form1
             End If
             If lblVal.InvokeRequired Then
                 Dim d As New SetTextCallback(AddressOf SetText_lblVal)
-                lblVal.Invoke(d, New Object() {New String(l_DispTxt)})
+                lblVal.Invoke(d, New Object() {l_DispTxt})
             Else
                 lblVal.Text = l_DispTxt
             End If
@@ -163,7 +163,7 @@ Partial Public Class Form1
                 If Not lblMax.Text = Me.m_MaxVal Then
                     If lblMax.InvokeRequired Then
                         Dim d As New SetTextCallback(AddressOf SetText_lblMax)
-                        lblMax.Invoke(d, New Object() {New String(Me.m_MaxVal)})
+                        lblMax.Invoke(d, New Object() {Me.m_MaxVal})
                     Else
                         lblMax.Text = Me.m_MaxVal
                     End If
@@ -173,7 +173,7 @@ Partial Public Class Form1
                 If Not lblMin.Text = Me.m_MinVal Then
                     If lblMin.InvokeRequired Then
                         Dim d As New SetTextCallback(AddressOf SetText_lblMin)
-                        lblMin.Invoke(d, New Object() {New String(Me.m_MinVal)})
+                        lblMin.Invoke(d, New Object() {Me.m_MinVal})
                     Else
                         lblMin.Text = Me.m_MinVal
                     End If
@@ -206,7 +206,7 @@ Partial Public Class Form1
 
             If lblTani.InvokeRequired Then
                 Dim d As New SetTextCallback(AddressOf SetText_lblTani)
-                lblTani.Invoke(d, New Object() {New String(l_TaniLabel)})
+                lblTani.Invoke(d, New Object() {l_TaniLabel})
             Else
                 lblTani.Text = l_TaniLabel
             End If
@@ -224,9 +224,9 @@ Partial Public Class Form1
             If lblBattery.InvokeRequired Then
                 Dim d As New SetTextCallback(AddressOf SetText_lblBattery)
                 If Val(m_BattLevel) = 0 Then
-                    lblBattery.Invoke(d, New Object() {New String("----")})
+                    lblBattery.Invoke(d, New Object() {"----"})
                 Else
-                    lblBattery.Invoke(d, New Object() {New String(m_BattLevel & "V")})
+                    lblBattery.Invoke(d, New Object() {m_BattLevel & "V"})
                 End If
             Else
                 If Val(m_BattLevel) = 0 Then
@@ -255,7 +255,7 @@ Partial Public Class Form1
             End If
             If lblRFlevel.InvokeRequired Then
                 Dim d As New SetTextCallback(AddressOf SetText_lblRfLevel)
-                lblRFlevel.Invoke(d, New Object() {New String(l_RFlevel)})
+                lblRFlevel.Invoke(d, New Object() {l_RFlevel})
             Else
                 lblRFlevel.Text = l_RFlevel
             End If

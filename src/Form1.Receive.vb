@@ -600,8 +600,7 @@ Partial Public Class Form1
         ' A value of 1 is the continuous marker set by SetSamplingMSEC. In that mode MyClock runs
         ' once per accepted line.
         If g_samp_m_sec = 1 Then
-            Dim dummy As Object = Nothing
-            MyClock(dummy)
+            MyClock(Nothing)
         End If
 ' Every runtime error in this function reaches here through DispErr, so callers see 0 both for
 ' success and for a failed decode.

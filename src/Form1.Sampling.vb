@@ -303,12 +303,12 @@ EndSub:
                     ' For intervals over an hour, the stopwatch restarts every tick, so drift is
                     ' only the overshoot of this single interval. An overshoot longer than a whole
                     ' interval is treated as zero.
-                    Dim lngDiff = g_objStopWatch.ElapsedMilliseconds - (1 * g_samp_m_sec)
+                    Dim lngDiff = g_objStopWatch.ElapsedMilliseconds - g_samp_m_sec
                     If lngDiff > g_samp_m_sec Then
                         lngDiff = 0
                     End If
                     g_objStopWatch.Reset()
-                    Dim lngTimer = g_samp_m_sec - (lngDiff)
+                    Dim lngTimer = g_samp_m_sec - lngDiff
                     l_timer.Change(lngTimer, g_samp_m_sec)
                     g_objStopWatch.Start()
                 End If
@@ -372,12 +372,8 @@ EndSub:
     End Sub
     Private Sub DataSamplingSave()
 
-        Dim compVal As Integer
-
         If l_flgRunning Then
-            compVal = g_CompactHeader
-
-            SaveMeasureDatas(g_cnt_timer, g_cnt_timer, compVal)
+            SaveMeasureDatas(g_cnt_timer, g_cnt_timer, g_CompactHeader)
 
             ' Wrap-around: at g_RecordMax the last timestamp moves to slot 0 and is saved again
             ' there, and counting resumes at 1. With g_RecordMax 100, record 100 is saved, then
@@ -385,7 +381,7 @@ EndSub:
             If g_cnt_timer >= g_RecordMax Then
                 l_dateTimeDatas(0) = l_dateTimeDatas(g_cnt_timer)
                 g_cnt_timer = 0
-                SaveMeasureDatas(g_cnt_timer, g_cnt_timer, compVal)
+                SaveMeasureDatas(g_cnt_timer, g_cnt_timer, g_CompactHeader)
             End If
             g_cnt_timer = g_cnt_timer + 1
             g_cnt_total_record = g_cnt_total_record + 1

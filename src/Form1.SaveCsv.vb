@@ -463,7 +463,7 @@ Partial Public Class Form1
     Private Sub COMX_OutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles COM1_OutToolStripMenuItem.Click, COM2_OutToolStripMenuItem.Click, COM3_OutToolStripMenuItem.Click, COM4_OutToolStripMenuItem.Click, COM5_OutToolStripMenuItem.Click, COM6_OutToolStripMenuItem.Click, COM7_OutToolStripMenuItem.Click, COM8_OutToolStripMenuItem.Click, COM9_OutToolStripMenuItem.Click, COM10_OutToolStripMenuItem.Click, COM11_OutToolStripMenuItem.Click, COM12_OutToolStripMenuItem.Click, COM13_OutToolStripMenuItem.Click, COM14_OutToolStripMenuItem.Click, COM15_OutToolStripMenuItem.Click, COM16_OutToolStripMenuItem.Click, COM17_OutToolStripMenuItem.Click, COM18_OutToolStripMenuItem.Click, COM19_OutToolStripMenuItem.Click, COM20_OutToolStripMenuItem.Click
         ' Characters 4 and 5 of the item name give the port number, and Val stops at the
         ' underscore. "COM1_Out…" gives "1_", which becomes 1, and "COM12_Out…" gives 12.
-        Dim Idx As Integer = CInt(Val(Mid(sender.name, 4, 2)))
+        Dim Idx As Integer = Val(Mid(sender.name, 4, 2))
         SetComOutMenuSelected(Idx)
         If g_chk_CompareEach Then
             SearchComMenuDisable(g_strComPortOutName)
@@ -625,7 +625,7 @@ Partial Public Class Form1
                 ' Every byte available now is read one at a time. Each byte is fed to
                 ' ShiftJisByte_ToStr so that multi-byte Shift_JIS characters are joined across
                 ' bytes and events.
-                l_buff = New Byte((SerialPort2.BytesToRead) - 1) {}
+                l_buff = New Byte(SerialPort2.BytesToRead - 1) {}
                 For count = count To (l_buff.Length - 1)
 
                     l_buff(count) = CByte(SerialPort2.ReadByte)

@@ -121,7 +121,7 @@ Partial Public Class Form1
             lblTani.Top = frmBase.lblTaniCh01.Location.Y * iBase
             lblTani.TextAlign = frmBase.lblTaniCh01.TextAlign
             srcFont = frmBase.lblTaniCh01.Font
-            lblTani.Font = New Font(srcFont.FontFamily, srcFont.SizeInPoints * If(iBase < 2, iBase, iBase))
+            lblTani.Font = New Font(srcFont.FontFamily, srcFont.SizeInPoints * iBase)
             lblTani.Height = frmBase.lblTaniCh01.Size.Height * iBase
             lblTani.Width = frmBase.lblTaniCh01.Size.Width * iBase
             pnlDispPanel.Controls.Add(lblTani)

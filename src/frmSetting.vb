@@ -128,7 +128,7 @@ Public Class frmSetting
         g_strSaveDirPath = strPath
         ' Keeps the integer part below 1000, e.g. "1234.7" becomes 234. Non-numeric text gives 0.
         Form1.txtDropCnt.Text = Format(Int(Val(txtDropCnt.Text) Mod 1000), "")
-        Form1.txtBatteryLower.Text = (Format(Val(txtBatteryLower.Text)))
+        Form1.txtBatteryLower.Text = Format(Val(txtBatteryLower.Text))
         g_sglRFlevelLimit = Val(txtRFlimit.Text)
         g_strInvalidValString = txtInvalidValString.Text
         g_chkTimeSave = IIf(chkTimeSave.Checked, 1, 0)
@@ -237,7 +237,7 @@ Public Class frmSetting
         ' becomes "<MyDocuments>\log". It takes effect on OK.
         idx = g_strSaveDirPath.LastIndexOf("\")
         If idx >= 0 Then str_dir = g_strSaveDirPath.Substring(idx + 1) Else str_dir = g_strSaveDirPath
-        strPath = (System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & str_dir)
+        strPath = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & str_dir
     End Sub
 
     Private Sub cmdColorSet_Click(sender As Object, e As EventArgs) Handles cmdDropBkCol.Click

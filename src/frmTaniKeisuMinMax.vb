@@ -58,7 +58,7 @@ Public Class frmTaniKeisuMinMax
             strOffoset1 = Format(g_sglOff1Val(intLp), "")
             strOffoset2 = Format(g_sglOff2Val(intLp), "")
             '小数点
-            strPoint = IIf(Val(g_intDispPoint(intLp)) < 0, "無効", Format(Val(g_intDispPoint(intLp)), ""))
+            strPoint = IIf(g_intDispPoint(intLp) < 0, "無効", Format(g_intDispPoint(intLp), ""))
             ' Row n-1 holds channel n. cmdOk relies on this order to write each row back to its
             ' channel. The Scale cell shows "変換..." and acts as a button that opens the converter.
             Call DataGridView1.Rows.Add("ch" & Format(intLp, ""),
