@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Threading
 
 ''' <summary>
-''' J3 measure, J4 saving, J5 the serial monitor, J6 sending and J16 monitor mode, through the
+''' Measuring, saving, the serial monitor, sending and monitor mode, through the
 ''' virtual port pair COM3/DEV3 with frames as the device stand-in builds them.
 ''' </summary>
 Public Class MeasureTests

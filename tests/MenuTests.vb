@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 
 ''' <summary>
-''' J7 sampling, J10 settings, J12 the save file name, J13 clearing min/max and J15 exit, each
+''' Sampling, settings, the save file name, clearing min/max and exit, each
 ''' reached through its menu item, button or dialog.
 ''' </summary>
 Public Class MenuTests

@@ -1,4 +1,4 @@
-''' <summary>J8 moving average and J9 the per-channel table with its scale conversion.</summary>
+''' <summary>The moving average and the per-channel table with its scale conversion.</summary>
 Public Class PanelTests
     ''' <summary>Gives a channel (1 unless named) the default scaling: the received value is shown as it is.</summary>
     Friend Shared Sub PlainScaling(Optional p_ch As Integer = 1)

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>J11 compare output on COM4/DEV4 and J14 reading the device through the stand-in.</summary>
+''' <summary>Compare output on COM4/DEV4 and reading the device through the stand-in.</summary>
 Public Class PortTests
     Private ReadOnly f As Form1 = TestProgram.Main
 

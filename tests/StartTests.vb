@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>J1 start, J2 choosing the input port, J10/J15 the settings file.</summary>
+''' <summary>Start, choosing the input port and the settings file.</summary>
 Public Class StartTests
     <Fact>
     Public Sub StartReadsTheIniAndListsThePorts()
