@@ -52,7 +52,7 @@ Partial Public Class Form1
         ''' that fails, so a partly set-up panel is still added to the form.
         ''' </summary>
         Public Sub SetToForm(ByVal frmBase As Form1)
-            On Error GoTo Err_Renamed
+            On Error GoTo Err_Handler
             Dim srcFont As Font
             Dim iBase As Single
             ' Scale factor for every size and font. It is 1 with more than 8 channels or unless
@@ -277,7 +277,7 @@ Partial Public Class Form1
             frmBase.Controls.Add(pnlDispPanel)
             _form1 = frmBase
             Exit Sub
-Err_Renamed:
+Err_Handler:
             Resume Next
         End Sub
     End Class
