@@ -161,24 +161,6 @@ Partial Public Class Form1
         Public Sub SetCompareData()
         End Sub
 
-        Private Sub SetText_lblTani(ByVal text As String)
-            Me.lblTani.Text = text
-        End Sub
-        Private Sub SetText_lblVal(ByVal text As String)
-            Me.lblVal.Text = text
-        End Sub
-        Private Sub SetText_lblMin(ByVal text As String)
-            Me.lblMin.Text = text
-        End Sub
-        Private Sub SetText_lblMax(ByVal text As String)
-            Me.lblMax.Text = text
-        End Sub
-        Private Sub SetText_lblRfLevel(ByVal text As String)
-            Me.lblRFlevel.Text = text
-        End Sub
-        Private Sub SetText_lblBattery(ByVal text As String)
-            Me.lblBattery.Text = text
-        End Sub
         ''' <summary>
         ''' The file form joins unit and comment with ";". An empty comment gives the unit alone.
         ''' </summary>

@@ -19,8 +19,8 @@ Partial Public Class Form1
             Dim l_ch As Integer
             Dim l_dataInfo As Integer
 
-            ' The sampling tick calls this on a pool thread; the panel's controls are read and
-            ' coloured on the UI thread that owns them.
+            ' The sampling tick calls this on a pool thread; the panel's controls are read, coloured
+            ' and written on the UI thread that owns them, so the rest sets them directly.
             If lblVal.InvokeRequired Then
                 lblVal.Invoke(New Action(Of Boolean, CALL_TYPE)(AddressOf DispPanelDatas), p_dropCheck, p_CallType)
                 Exit Sub
@@ -57,12 +57,7 @@ Partial Public Class Form1
                         ' changes the colour.
                         If g_chk_HoldDropVal = 0 Then
                             If Not lblVal.Text = "----" Then
-                                If lblVal.InvokeRequired Then
-                                    Dim d As New SetTextCallback(AddressOf SetText_lblVal)
-                                    lblVal.Invoke(d, New Object() {"----"})
-                                Else
-                                    lblVal.Text = "----"
-                                End If
+                                lblVal.Text = "----"
                             End If
                         End If
 
@@ -152,31 +147,16 @@ Partial Public Class Form1
             If l_DispTxt = "" Then
                 l_DispTxt = "----"
             End If
-            If lblVal.InvokeRequired Then
-                Dim d As New SetTextCallback(AddressOf SetText_lblVal)
-                lblVal.Invoke(d, New Object() {l_DispTxt})
-            Else
-                lblVal.Text = l_DispTxt
-            End If
+            lblVal.Text = l_DispTxt
 
             If Not IsNothing(Me.m_MaxVal) Then
                 If Not lblMax.Text = Me.m_MaxVal Then
-                    If lblMax.InvokeRequired Then
-                        Dim d As New SetTextCallback(AddressOf SetText_lblMax)
-                        lblMax.Invoke(d, New Object() {Me.m_MaxVal})
-                    Else
-                        lblMax.Text = Me.m_MaxVal
-                    End If
+                    lblMax.Text = Me.m_MaxVal
                 End If
             End If
             If Not IsNothing(Me.m_MinVal) Then
                 If Not lblMin.Text = Me.m_MinVal Then
-                    If lblMin.InvokeRequired Then
-                        Dim d As New SetTextCallback(AddressOf SetText_lblMin)
-                        lblMin.Invoke(d, New Object() {Me.m_MinVal})
-                    Else
-                        lblMin.Text = Me.m_MinVal
-                    End If
+                    lblMin.Text = Me.m_MinVal
                 End If
             End If
 
@@ -204,12 +184,7 @@ Partial Public Class Form1
                 l_TaniLabel = m_TaniLabel
             End If
 
-            If lblTani.InvokeRequired Then
-                Dim d As New SetTextCallback(AddressOf SetText_lblTani)
-                lblTani.Invoke(d, New Object() {l_TaniLabel})
-            Else
-                lblTani.Text = l_TaniLabel
-            End If
+            lblTani.Text = l_TaniLabel
 
             ' A battery reading of 0 counts as no reading: it is never flagged low and is shown as
             ' "----".
@@ -221,19 +196,10 @@ Partial Public Class Form1
             Else
                 pnlBatt.BackColor = _form1.pnlBattCh01.BackColor
             End If
-            If lblBattery.InvokeRequired Then
-                Dim d As New SetTextCallback(AddressOf SetText_lblBattery)
-                If Val(m_BattLevel) = 0 Then
-                    lblBattery.Invoke(d, New Object() {"----"})
-                Else
-                    lblBattery.Invoke(d, New Object() {m_BattLevel & "V"})
-                End If
+            If Val(m_BattLevel) = 0 Then
+                lblBattery.Text = "----"
             Else
-                If Val(m_BattLevel) = 0 Then
-                    lblBattery.Text = "----"
-                Else
-                    lblBattery.Text = m_BattLevel & "V"
-                End If
+                lblBattery.Text = m_BattLevel & "V"
             End If
 
             ' Signal strength is checked only when temperature is not shown; with temperature
@@ -253,12 +219,7 @@ Partial Public Class Form1
             Else
                 l_RFlevel = m_RFlevel
             End If
-            If lblRFlevel.InvokeRequired Then
-                Dim d As New SetTextCallback(AddressOf SetText_lblRfLevel)
-                lblRFlevel.Invoke(d, New Object() {l_RFlevel})
-            Else
-                lblRFlevel.Text = l_RFlevel
-            End If
+            lblRFlevel.Text = l_RFlevel
 
             ' Stores the code before any s_Err override below. Clearing m_DataUpdate makes the
             ' next tick count as a drop unless new data arrives first.
