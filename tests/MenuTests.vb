@@ -142,7 +142,7 @@ Public Class MenuTests
             Sub()
                 PanelTests.PlainScaling()
                 Dim panel = f.objDispPanel(0)
-                panel.SetFormDefaultText(7)
+                panel.SetFormDefaultText(Form1.DispPanel.C_ALL_BITS)
                 For Each strVal In {"9", "10", "2"}
                     panel.SetPanelDatas(strVal, "", "80", "3.0", "", Form1.CALL_TYPE.C_CALL_RECV, "")
                     panel.DispPanelDatas(True, Form1.CALL_TYPE.C_CALL_DISP)

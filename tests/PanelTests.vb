@@ -25,7 +25,7 @@ Public Class PanelTests
                 Assert.Equal(2, g_ave_max)
                 PlainScaling()
                 Dim panel = f.objDispPanel(0)
-                panel.SetFormDefaultText(7)
+                panel.SetFormDefaultText(Form1.DispPanel.C_ALL_BITS)
                 f.chkDispType.Checked = True
                 Try
                     ' Channel 1's frames, each followed by a sampling tick.

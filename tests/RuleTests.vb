@@ -59,7 +59,7 @@ Public Class RuleTests
                     g_cnt_timer = 1
                     For Each intHold In {0, 1}
                         g_chk_HoldDropVal = intHold
-                        panel.SetFormDefaultText(7)
+                        panel.SetFormDefaultText(Form1.DispPanel.C_ALL_BITS)
                         panel.SetPanelDatas("12", "", "80", "0", "", Form1.CALL_TYPE.C_CALL_RECV, "")
                         panel.DispPanelDatas(True, Form1.CALL_TYPE.C_CALL_DISP)
                         panel.DispPanelDatas(True, Form1.CALL_TYPE.C_CALL_DISP)
@@ -94,7 +94,7 @@ Public Class RuleTests
                     g_sglBattLevelLimit(1) = 2.5F : g_sglRFlevelLimit = 50
                     f.l_flgRunning = 1
                     g_cnt_timer = 1
-                    panel.SetFormDefaultText(7)
+                    panel.SetFormDefaultText(Form1.DispPanel.C_ALL_BITS)
                     ' Value, RF, battery; the value's colour, the battery and RF panels' colours and the code.
                     For Each c In {("60", "80", "3.0", g_col_UpperLimitBkCol.ToArgb, False, False, g_Err_UpperLimit),
                                    ("5", "80", "3.0", g_col_LowerLimitBkCol.ToArgb, False, False, g_Err_LowLimit),
@@ -124,7 +124,7 @@ Public Class RuleTests
                     g_chkUpperLimit = chkUpper : g_chkLowerLimit = chkLower
                     f.l_flgRunning = 0
                     g_cnt_timer = lngTimer
-                    panel.SetFormDefaultText(7)
+                    panel.SetFormDefaultText(Form1.DispPanel.C_ALL_BITS)
                 End Try
             End Sub)
     End Sub
